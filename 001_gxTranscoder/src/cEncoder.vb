@@ -1,0 +1,3 @@
+Public Class cEncoder
+
+End Class

@@ -1,0 +1,107 @@
+using System;
+using System.Web;
+using System.Web.Caching;
+
+namespace Talroren.AmazonECSNet.JP
+{
+	/// <summary>
+	/// Queries Amazon for information about the specified similar items.
+	/// </summary>
+	public sealed class SimilarItemsRequest : Request
+	{	
+		/// <summary>
+		/// Every call overwrites these fields, so one instance should handle one call at a time.
+		/// </summary>
+		private WebServices.SimilarityLookupResponse similarityLookupResponse;
+
+		private WebServices.SimilarityLookup similarityLookup = new WebServices.SimilarityLookup();
+
+		private WebServices.SimilarityLookupRequest similarityLookupRequest = new WebServices.SimilarityLookupRequest();
+
+	
+		/// <summary>
+		/// Constructor
+		/// </summary>
+		public SimilarItemsRequest()
+		{
+		}
+		
+		/// <summary>
+		/// Returns a list of items that are similar to the specified item.
+		/// </summary>
+		/// <param name="ASIN">ASIN identifier of the specified item, e.g. B00000J450</param>
+		/// <param name="useCache">Specify false to not cache the returned object</param>
+		/// <returns>A list of items that are similar to the specified product</returns>
+		public WebServices.Items GetSimilarItems(string ASIN,bool useCache)
+		{
+			similarityLookup.SubscriptionId = subscriptionId;
+			similarityLookup.AssociateTag = associateTag;
+
+			similarityLookupRequest.ItemId = new string[1] {ASIN};
+			similarityLookupRequest.ResponseGroup = new string[1]{"Large"};
+
+			similarityLookup.Request = new WebServices.SimilarityLookupRequest[1]{similarityLookupRequest};
+
+			if(useCache)
+			{
+				// The key depends on the ASIN alone, so B00000J450 gives
+				// similar_items_to_B00000J450. A current HTTP request is required.
+				string cacheIdentifier = "similar_items_to_"+ASIN;
+				if(HttpContext.Current.Cache[cacheIdentifier]==null)
+				{
+					try
+					{
+						similarityLookupResponse =      amazonService.SimilarityLookup( similarityLookup);
+						// The response is cached before the error checks below, so an error
+						// response is rethrown on every hit until the absolute 24-hour expiry.
+						// TimeSpan.Zero means no sliding.
+						HttpContext.Current.Cache.Insert(cacheIdentifier,similarityLookupResponse,null,DateTime.Now.AddHours(24),TimeSpan.Zero);
+					}
+					catch(Exception exc)
+					{
+						// The original exception type is lost; its type and stack trace appear
+						// only in the message text.
+						throw new Exception(exc.ToString());
+					}	
+				}
+				else
+				{
+					similarityLookupResponse = (WebServices.SimilarityLookupResponse)HttpContext.
+						Current.Cache[cacheIdentifier];
+				}
+			}
+			else
+			{
+				try
+				{
+					similarityLookupResponse = amazonService.SimilarityLookup( similarityLookup);
+				}
+				catch(Exception exc)
+				{
+					throw new Exception(exc.ToString());
+				}
+			}
+			
+			WebServices.Items[] items = similarityLookupResponse.Items;
+			if(items == null)
+			{
+				throw new Exception("Server Error - no response received");
+			}
+			
+			// Only the first reported error becomes the exception message.
+			if(items[0].Request.Errors != null)
+			{
+				throw new Exception(items[0].Request.Errors[0].Message);
+			}
+
+			if(items != null && null != items[0])
+			{
+				return items[0];
+			}
+			else
+			{
+				return null;
+			}		
+		}
+	}
+}

@@ -1,0 +1,107 @@
+using System;
+using System.Data;
+using System.Xml.Serialization;
+using System.Web.Services;
+using System.Web.Services.Protocols;
+using System.Web.Caching;
+using System.Web;
+
+namespace Talroren.AmazonECSNet.US{
+    public sealed class NodeChildrenRequest : Request {
+
+        private WebServices.BrowseNodeLookupResponse browseNodeLookupResponse;
+
+        private WebServices.BrowseNodeLookup
+            browseNodeLookup = new Talroren.AmazonECSNet.US.WebServices.BrowseNodeLookup();
+        private WebServices.BrowseNodeLookupRequest
+            browseNodeLookupRequest = new Talroren.AmazonECSNet.US.WebServices.BrowseNodeLookupRequest();
+
+        public NodeChildrenRequest() {
+        }
+
+    public DataTable GetNodeChildren(string nodeId, bool useCache) {
+
+        // set request operation
+        browseNodeLookup.SubscriptionId = subscriptionId;
+        browseNodeLookup.AssociateTag = associateTag;
+        // One node id per request, so only the first entry of each response array is read below.
+        browseNodeLookupRequest.BrowseNodeId = new string[1] { nodeId };
+        browseNodeLookupRequest.ResponseGroup = new string[1]{"BrowseNodeInfo"};
+
+        browseNodeLookup.Request = new Talroren.AmazonECSNet.US.WebServices.BrowseNodeLookupRequest[1]{
+                                    browseNodeLookupRequest};
+
+        // The cache path needs a current HTTP request, since HttpContext.Current is null outside
+        // one.
+        if(useCache){
+            string strKey = "node_children_" + nodeId;
+            if (HttpContext.Current.Cache[strKey] == null){
+                try{
+                    browseNodeLookupResponse = amazonService.BrowseNodeLookup(browseNodeLookup);
+                    // Absolute expiry 24 hours after insert; TimeSpan.Zero turns off sliding
+                    // expiry, so reads don't extend it. The whole response is cached, so any error
+                    // it carries is thrown again on each cache hit.
+                    HttpContext.Current.Cache.Insert(strKey, browseNodeLookupResponse, null,
+                          DateTime.Now.AddHours(24.0), TimeSpan.Zero);
+                }catch(Exception  e){
+                    // Callers only ever get a plain Exception whose message holds the full text of
+                    // the original.
+                    throw new Exception(e.ToString());
+                }
+            }
+            else
+                browseNodeLookupResponse =
+                        (WebServices.BrowseNodeLookupResponse)HttpContext.Current.Cache[strKey];
+        }else{
+            try{
+                browseNodeLookupResponse = amazonService.BrowseNodeLookup(browseNodeLookup);
+            }catch(Exception  e){
+                throw new Exception(e.ToString());
+            }
+        }
+
+        WebServices.BrowseNodes[] bnsA =  browseNodeLookupResponse.BrowseNodes;
+
+        if( bnsA == null)
+            throw new Exception("Server Error - no response received");
+
+        //Check for errors
+        if(bnsA[0].Request.Errors != null)
+            throw new Exception(bnsA[0].Request.Errors[0].Message);
+
+        if( bnsA != null){
+            WebServices.BrowseNodes bns = bnsA[0];
+            if(bns != null){
+                WebServices.BrowseNode[] bnA = bns.BrowseNode;
+                if (bnA != null &&
+                    bnA[0] != null){
+                    WebServices.BrowseNode [] bnA2 = bnA[0].Children;
+                    if (bnA2 != null){
+                        DataTable dt = new DataTable();
+                        dt.Columns.Add(new DataColumn("NodeName", typeof(string)));
+                        dt.Columns.Add(new DataColumn("NodeId", typeof(string)));
+                        foreach (WebServices.BrowseNode bn in bnA2){
+                            if (bn != null){
+                                DataRow child = dt.NewRow();
+                                // A missing name or id leaves that cell DBNull, but the row is
+                                // still added.
+                                if (bn.Name != null)
+                                    child["NodeName"] = bn.Name;
+                                if (bn.BrowseNodeId != null)
+                                    child["NodeId"] = bn.BrowseNodeId;
+                                dt.Rows.Add(child);
+                            }
+                        }
+                        // Empty Children gives a table with columns and no rows; null Children
+                        // falls through to null.
+                        return dt;
+                    }
+                }
+            }
+        }
+        // something gone wrong if still got here
+        return null;
+
+    }
+}
+}
