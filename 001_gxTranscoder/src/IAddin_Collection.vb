@@ -42,7 +42,7 @@ Public Class IAddin_Collection
         Me.InnerList.Remove(iPluginObj)
     End Sub
 
-    Public Overloads Function toArray() As gallera.interface2.IPlugin2
-        Return Me.InnerList.ToArray
+    Public Overloads Function toArray() As gallera.interface2.IPlugin2()
+        Return Me.InnerList.ToArray(GetType(gallera.interface2.IPlugin2))
     End Function
 End Class

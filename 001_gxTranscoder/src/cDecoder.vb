@@ -313,7 +313,7 @@ SkipStream:
         Return True
     End Function
     Function GetDecoderSupportedFormats() As String
-        Dim strDsF As String = ".mp3,.mp2.mp1,.wav,.aiff,.ogg,.flac,.mpc,.mpp,.mp+,.wv,.mp4,.acc,.m4a,.mov"
+        Dim strDsF As String = ".mp3,.mp2,.mp1,.wav,.aiff,.ogg,.flac,.mpc,.mpp,.mp+,.wv,.mp4,.aac,.m4a,.mov"
         strDsF = strDsF & ",.ape,.apl,.spx,.cda,.shn,.pac,.als,.ofr,.ofs"
         Return strDsF
     End Function
