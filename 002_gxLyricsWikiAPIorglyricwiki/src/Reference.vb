@@ -529,3 +529,649 @@ Public Class LyricWiki
         Return false
     End Function
 End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.SerializableAttribute(),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code"),  _
+ System.Xml.Serialization.SoapTypeAttribute([Namespace]:="urn:LyricWiki")>  _
+Partial Public Class SongResult
+    
+    Private artistField As String
+    
+    Private songField As String
+    
+    '''<remarks/>
+    Public Property artist() As String
+        Get
+            Return Me.artistField
+        End Get
+        Set
+            Me.artistField = value
+        End Set
+    End Property
+    
+    '''<remarks/>
+    Public Property song() As String
+        Get
+            Return Me.songField
+        End Get
+        Set
+            Me.songField = value
+        End Set
+    End Property
+    End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.SerializableAttribute(),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code"),  _
+ System.Xml.Serialization.SoapTypeAttribute([Namespace]:="urn:LyricWiki")>  _
+Partial Public Class LyricsResult
+    
+    Private artistField As String
+    
+    Private songField As String
+    
+    Private lyricsField As String
+    
+    Private urlField As String
+    
+    '''<remarks/>
+    Public Property artist() As String
+        Get
+            Return Me.artistField
+        End Get
+        Set
+            Me.artistField = value
+        End Set
+    End Property
+    
+    '''<remarks/>
+    Public Property song() As String
+        Get
+            Return Me.songField
+        End Get
+        Set
+            Me.songField = value
+        End Set
+    End Property
+    
+    '''<remarks/>
+    Public Property lyrics() As String
+        Get
+            Return Me.lyricsField
+        End Get
+        Set
+            Me.lyricsField = value
+        End Set
+    End Property
+    
+    '''<remarks/>
+    Public Property url() As String
+        Get
+            Return Me.urlField
+        End Get
+        Set
+            Me.urlField = value
+        End Set
+    End Property
+    End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.SerializableAttribute(),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code"),  _
+ System.Xml.Serialization.SoapTypeAttribute([Namespace]:="urn:LyricWiki")>  _
+Partial Public Class SOTDResult
+    
+    Private artistField As String
+    
+    Private songField As String
+    
+    Private nominatedByField As String
+    
+    Private reasonField As String
+    
+    Private lyricsField As String
+    
+    '''<remarks/>
+    Public Property artist() As String
+        Get
+            Return Me.artistField
+        End Get
+        Set
+            Me.artistField = value
+        End Set
+    End Property
+    
+    '''<remarks/>
+    Public Property song() As String
+        Get
+            Return Me.songField
+        End Get
+        Set
+            Me.songField = value
+        End Set
+    End Property
+    
+    '''<remarks/>
+    Public Property nominatedBy() As String
+        Get
+            Return Me.nominatedByField
+        End Get
+        Set
+            Me.nominatedByField = value
+        End Set
+    End Property
+    
+    '''<remarks/>
+    Public Property reason() As String
+        Get
+            Return Me.reasonField
+        End Get
+        Set
+            Me.reasonField = value
+        End Set
+    End Property
+    
+    '''<remarks/>
+    Public Property lyrics() As String
+        Get
+            Return Me.lyricsField
+        End Get
+        Set
+            Me.lyricsField = value
+        End Set
+    End Property
+    End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+Public Delegate Sub checkSongExistsCompletedEventHandler(ByVal sender As Object, ByVal e As checkSongExistsCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code")>  _
+Partial Public Class checkSongExistsCompletedEventArgs
+    Inherits System.ComponentModel.AsyncCompletedEventArgs
+    
+    Private results() As Object
+    
+    Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+        MyBase.New(exception, cancelled, userState)
+        Me.results = results
+    End Sub
+    
+    '''<remarks/>
+    Public ReadOnly Property Result() As Boolean
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(0),Boolean)
+        End Get
+    End Property
+End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+Public Delegate Sub searchArtistsCompletedEventHandler(ByVal sender As Object, ByVal e As searchArtistsCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code")>  _
+Partial Public Class searchArtistsCompletedEventArgs
+    Inherits System.ComponentModel.AsyncCompletedEventArgs
+    
+    Private results() As Object
+    
+    Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+        MyBase.New(exception, cancelled, userState)
+        Me.results = results
+    End Sub
+    
+    '''<remarks/>
+    Public ReadOnly Property Result() As String()
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(0),String())
+        End Get
+    End Property
+End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+Public Delegate Sub searchAlbumsCompletedEventHandler(ByVal sender As Object, ByVal e As searchAlbumsCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code")>  _
+Partial Public Class searchAlbumsCompletedEventArgs
+    Inherits System.ComponentModel.AsyncCompletedEventArgs
+    
+    Private results() As Object
+    
+    Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+        MyBase.New(exception, cancelled, userState)
+        Me.results = results
+    End Sub
+    
+    '''<remarks/>
+    Public ReadOnly Property Result() As String()
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(0),String())
+        End Get
+    End Property
+End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+Public Delegate Sub searchSongsCompletedEventHandler(ByVal sender As Object, ByVal e As searchSongsCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code")>  _
+Partial Public Class searchSongsCompletedEventArgs
+    Inherits System.ComponentModel.AsyncCompletedEventArgs
+    
+    Private results() As Object
+    
+    Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+        MyBase.New(exception, cancelled, userState)
+        Me.results = results
+    End Sub
+    
+    '''<remarks/>
+    Public ReadOnly Property Result() As SongResult
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(0),SongResult)
+        End Get
+    End Property
+End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+Public Delegate Sub getSOTDCompletedEventHandler(ByVal sender As Object, ByVal e As getSOTDCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code")>  _
+Partial Public Class getSOTDCompletedEventArgs
+    Inherits System.ComponentModel.AsyncCompletedEventArgs
+    
+    Private results() As Object
+    
+    Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+        MyBase.New(exception, cancelled, userState)
+        Me.results = results
+    End Sub
+    
+    '''<remarks/>
+    Public ReadOnly Property Result() As SOTDResult
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(0),SOTDResult)
+        End Get
+    End Property
+End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+Public Delegate Sub getSongCompletedEventHandler(ByVal sender As Object, ByVal e As getSongCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code")>  _
+Partial Public Class getSongCompletedEventArgs
+    Inherits System.ComponentModel.AsyncCompletedEventArgs
+    
+    Private results() As Object
+    
+    Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+        MyBase.New(exception, cancelled, userState)
+        Me.results = results
+    End Sub
+    
+    '''<remarks/>
+    Public ReadOnly Property Result() As LyricsResult
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(0),LyricsResult)
+        End Get
+    End Property
+End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+Public Delegate Sub getSongResultCompletedEventHandler(ByVal sender As Object, ByVal e As getSongResultCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code")>  _
+Partial Public Class getSongResultCompletedEventArgs
+    Inherits System.ComponentModel.AsyncCompletedEventArgs
+    
+    Private results() As Object
+    
+    Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+        MyBase.New(exception, cancelled, userState)
+        Me.results = results
+    End Sub
+    
+    '''<remarks/>
+    Public ReadOnly Property Result() As LyricsResult
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(0),LyricsResult)
+        End Get
+    End Property
+End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+Public Delegate Sub getArtistCompletedEventHandler(ByVal sender As Object, ByVal e As getArtistCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code")>  _
+Partial Public Class getArtistCompletedEventArgs
+    Inherits System.ComponentModel.AsyncCompletedEventArgs
+    
+    Private results() As Object
+    
+    Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+        MyBase.New(exception, cancelled, userState)
+        Me.results = results
+    End Sub
+    
+    '''<remarks/>
+    Public ReadOnly Property Result() As String()
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(0),String())
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property artist() As String
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(1),String)
+        End Get
+    End Property
+End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+Public Delegate Sub getAlbumCompletedEventHandler(ByVal sender As Object, ByVal e As getAlbumCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code")>  _
+Partial Public Class getAlbumCompletedEventArgs
+    Inherits System.ComponentModel.AsyncCompletedEventArgs
+    
+    Private results() As Object
+    
+    Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+        MyBase.New(exception, cancelled, userState)
+        Me.results = results
+    End Sub
+    
+    '''<remarks/>
+    Public ReadOnly Property Result() As String
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(0),String)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property artist() As String
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(1),String)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property album() As String
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(2),String)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property year() As Integer
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(3),Integer)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property songs() As String()
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(4),String())
+        End Get
+    End Property
+End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+Public Delegate Sub postArtistCompletedEventHandler(ByVal sender As Object, ByVal e As postArtistCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code")>  _
+Partial Public Class postArtistCompletedEventArgs
+    Inherits System.ComponentModel.AsyncCompletedEventArgs
+    
+    Private results() As Object
+    
+    Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+        MyBase.New(exception, cancelled, userState)
+        Me.results = results
+    End Sub
+    
+    '''<remarks/>
+    Public ReadOnly Property Result() As Boolean
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(0),Boolean)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property artist() As String
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(1),String)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property message() As String
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(2),String)
+        End Get
+    End Property
+End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+Public Delegate Sub postAlbumCompletedEventHandler(ByVal sender As Object, ByVal e As postAlbumCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code")>  _
+Partial Public Class postAlbumCompletedEventArgs
+    Inherits System.ComponentModel.AsyncCompletedEventArgs
+    
+    Private results() As Object
+    
+    Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+        MyBase.New(exception, cancelled, userState)
+        Me.results = results
+    End Sub
+    
+    '''<remarks/>
+    Public ReadOnly Property Result() As Boolean
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(0),Boolean)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property artist() As String
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(1),String)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property album() As String
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(2),String)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property year() As Integer
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(3),Integer)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property message() As String
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(4),String)
+        End Get
+    End Property
+End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+Public Delegate Sub postSongCompletedEventHandler(ByVal sender As Object, ByVal e As postSongCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code")>  _
+Partial Public Class postSongCompletedEventArgs
+    Inherits System.ComponentModel.AsyncCompletedEventArgs
+    
+    Private results() As Object
+    
+    Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+        MyBase.New(exception, cancelled, userState)
+        Me.results = results
+    End Sub
+    
+    '''<remarks/>
+    Public ReadOnly Property Result() As Boolean
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(0),Boolean)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property artist() As String
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(1),String)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property song() As String
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(2),String)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property message() As String
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(3),String)
+        End Get
+    End Property
+End Class
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433")>  _
+Public Delegate Sub postSong_flagsCompletedEventHandler(ByVal sender As Object, ByVal e As postSong_flagsCompletedEventArgs)
+
+'''<remarks/>
+<System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.1433"),  _
+ System.Diagnostics.DebuggerStepThroughAttribute(),  _
+ System.ComponentModel.DesignerCategoryAttribute("code")>  _
+Partial Public Class postSong_flagsCompletedEventArgs
+    Inherits System.ComponentModel.AsyncCompletedEventArgs
+    
+    Private results() As Object
+    
+    Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+        MyBase.New(exception, cancelled, userState)
+        Me.results = results
+    End Sub
+    
+    '''<remarks/>
+    Public ReadOnly Property Result() As Boolean
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(0),Boolean)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property artist() As String
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(1),String)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property song() As String
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(2),String)
+        End Get
+    End Property
+    
+    '''<remarks/>
+    Public ReadOnly Property message() As String
+        Get
+            Me.RaiseExceptionIfNecessary
+            Return CType(Me.results(3),String)
+        End Get
+    End Property
+End Class
