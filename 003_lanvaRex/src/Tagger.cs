@@ -4,8 +4,7 @@ namespace lanvaRex
     using DevComponents.DotNetBar;
     using DevComponents.DotNetBar.Controls;
     using DevComponents.DotNetBar.Ribbon;
-    using LastFmLibNet;
-    using Talroren.AmazonECS.Net;
+    using Talroren.AmazonECSNet;
     using System;
     using System.CodeDom.Compiler;
     using System.ComponentModel;
