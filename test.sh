@@ -5,7 +5,6 @@
 cd "$(dirname "$0")"
 dotnet build BackEnd.sln -v q -nologo || { echo "0 passed, 1 failed"; exit 1; }
 runner=$(dirname "$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)")
-export MONO_IOMAP=all
 status=0
 : > build/test.log
 for dir in build/*.Tests; do

@@ -6,7 +6,6 @@ Public Enum BASSInit As Integer
 End Enum
 
 <Flags()> Public Enum BASSFlag As Integer
-    BASS_DEFAULT = 0
     BASS_SAMPLE_FLOAT = &H100
     BASS_STREAM_DECODE = &H200000
 End Enum

@@ -71,7 +71,6 @@ namespace DevComponents.AdvTree
 		public ColumnHeader(IContainer container) { container.Add(this); }
 		public string Name { get; set; }
 		public string Text { get; set; }
-		public int Width { get; set; }
 	}
 
 	public class NodeConnector : Component
