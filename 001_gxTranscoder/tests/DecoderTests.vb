@@ -95,6 +95,21 @@ Public Class DecoderTests
         Assert.InRange(info(3), 9000, 14000)
     End Sub
 
+    <Theory>
+    <InlineData(".ogg")>
+    <InlineData(".flac")>
+    Public Sub DecodesWhatFfmpegMadeFromAWav(ByVal extension As String)
+        Dim input As String = Path.Combine(dir, "in" & extension)
+        Dim output As String = Path.Combine(dir, "ff.wav")
+        Using p As Process = Process.Start(New ProcessStartInfo("ffmpeg", String.Format("-nostdin -v error -i ""{0}"" ""{1}""", WriteWav("src.wav", 32000, 2, 8000), input)) With {.UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+        Assert.True(New cDecoder().initDecoder(input, output))
+        Dim info() As Integer = WavInfo(output)
+        Assert.Equal(New Integer() {32000, 2, 16}, info.Take(3).ToArray())
+        Assert.InRange(info(3), 7000, 9000)
+    End Sub
+
     <Fact>
     Public Sub AnExtensionDecodeDoesNotHandleGivesFalse()
         Dim input As String = Path.Combine(dir, "a.xyz")

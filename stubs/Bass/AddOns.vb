@@ -1,9 +1,11 @@
-' Stand-in for the BASS add-ons (BASS.NET's AddOn namespaces): none of their decoders is here, so
-' each StreamCreateFile gives 0, as BASS does for a file it has no decoder for.
+' Stand-in for the BASS add-ons (BASS.NET's AddOn namespaces): FLAC, MPC, WV, APE, WMA, AC3, TTA
+' and SPX are handed on to Debian's ffmpeg (see Bass.StreamCreateThroughFfmpeg). OFR (ffmpeg has no
+' OptimFROG decoder) and MIDI (it needs a sound font) give 0, as BASS does for a file it has no
+' decoder for.
 Namespace AddOn.Flac
     Public NotInheritable Class BassFlac
         Public Shared Function BASS_FLAC_StreamCreateFile(ByVal file As String, ByVal offset As Long, ByVal length As Long, ByVal flags As BASSFlag) As Integer
-            Return 0
+            Return Bass.StreamCreateThroughFfmpeg(file)
         End Function
     End Class
 End Namespace
@@ -11,7 +13,7 @@ End Namespace
 Namespace AddOn.Mpc
     Public NotInheritable Class BassMpc
         Public Shared Function BASS_MPC_StreamCreateFile(ByVal file As String, ByVal offset As Long, ByVal length As Long, ByVal flags As BASSFlag) As Integer
-            Return 0
+            Return Bass.StreamCreateThroughFfmpeg(file)
         End Function
     End Class
 End Namespace
@@ -19,7 +21,7 @@ End Namespace
 Namespace AddOn.Wv
     Public NotInheritable Class BassWv
         Public Shared Function BASS_WV_StreamCreateFile(ByVal file As String, ByVal offset As Long, ByVal length As Long, ByVal flags As BASSFlag) As Integer
-            Return 0
+            Return Bass.StreamCreateThroughFfmpeg(file)
         End Function
     End Class
 End Namespace
@@ -27,7 +29,7 @@ End Namespace
 Namespace AddOn.Ape
     Public NotInheritable Class BassApe
         Public Shared Function BASS_APE_StreamCreateFile(ByVal file As String, ByVal offset As Long, ByVal length As Long, ByVal flags As BASSFlag) As Integer
-            Return 0
+            Return Bass.StreamCreateThroughFfmpeg(file)
         End Function
     End Class
 End Namespace
@@ -35,7 +37,7 @@ End Namespace
 Namespace AddOn.Wma
     Public NotInheritable Class BassWma
         Public Shared Function BASS_WMA_StreamCreateFile(ByVal file As String, ByVal offset As Long, ByVal length As Long, ByVal flags As BASSFlag) As Integer
-            Return 0
+            Return Bass.StreamCreateThroughFfmpeg(file)
         End Function
     End Class
 End Namespace
@@ -43,7 +45,7 @@ End Namespace
 Namespace AddOn.Ac3
     Public NotInheritable Class BassAc3
         Public Shared Function BASS_AC3_StreamCreateFile(ByVal file As String, ByVal offset As Long, ByVal length As Long, ByVal flags As BASSFlag) As Integer
-            Return 0
+            Return Bass.StreamCreateThroughFfmpeg(file)
         End Function
     End Class
 End Namespace
@@ -59,7 +61,7 @@ End Namespace
 Namespace AddOn.Tta
     Public NotInheritable Class BassTta
         Public Shared Function BASS_TTA_StreamCreateFile(ByVal file As String, ByVal offset As Long, ByVal length As Long, ByVal flags As BASSFlag) As Integer
-            Return 0
+            Return Bass.StreamCreateThroughFfmpeg(file)
         End Function
     End Class
 End Namespace
@@ -67,7 +69,7 @@ End Namespace
 Namespace AddOn.Spx
     Public NotInheritable Class BassSpx
         Public Shared Function BASS_SPX_StreamCreateFile(ByVal file As String, ByVal offset As Long, ByVal length As Long, ByVal flags As BASSFlag) As Integer
-            Return 0
+            Return Bass.StreamCreateThroughFfmpeg(file)
         End Function
     End Class
 End Namespace

@@ -1,6 +1,8 @@
 ' Stand-in for BASS.NET (Un4seen.Bass), which cannot be had here: only the members that cDecoder
-' calls. PCM WAV and MPEG audio (MP1/2/3, through NLayer) decode to float samples; other formats
-' give no stream (0), as BASS does when it has no decoder for a file.
+' calls. PCM WAV and MPEG audio (MP1/2/3, through NLayer) decode to float samples; .ogg, .aiff and
+' .aif (and the add-on formats, see AddOns.vb) are handed on to Debian's ffmpeg, which decodes them
+' into a temporary 16-bit WAV that the WAV stream reads. Other formats, or a failed or missing
+' ffmpeg, give no stream (0), as BASS does when it has no decoder for a file.
 Public Enum BASSInit As Integer
     BASS_DEFAULT = 0
 End Enum
@@ -44,6 +46,7 @@ Public NotInheritable Class Bass
         Private ReadOnly reader As IO.BinaryReader
         Private remaining As Long
         Private ReadOnly bits As Integer
+        Public Temporary As String
 
         Public Sub New(ByVal file As String)
             reader = New IO.BinaryReader(IO.File.OpenRead(file))
@@ -89,6 +92,7 @@ Public NotInheritable Class Bass
 
         Public Overrides Sub Close()
             reader.Close()
+            If Temporary IsNot Nothing Then IO.File.Delete(Temporary)
         End Sub
     End Class
 
@@ -127,11 +131,36 @@ Public NotInheritable Class Bass
             Select Case LCase(IO.Path.GetExtension(file))
                 Case ".wav" : s = New WavStream(file)
                 Case ".mp3", ".mp2", ".mp1" : s = New MpegStream(file)
+                Case ".ogg", ".aiff", ".aif" : Return StreamCreateThroughFfmpeg(file)
                 Case Else : Return 0
             End Select
         Catch ex As Exception
             Return 0
         End Try
+        Return Register(s)
+    End Function
+
+    ''' <summary>Decodes the file with ffmpeg into a temporary 16-bit WAV and opens a stream on it,
+    ''' which deletes that WAV when it is freed; 0 when ffmpeg fails or is not there.</summary>
+    Friend Shared Function StreamCreateThroughFfmpeg(ByVal file As String) As Integer
+        Dim temp As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".wav")
+        Try
+            Dim info As New ProcessStartInfo("ffmpeg", String.Format("-nostdin -v error -y -i ""{0}"" -c:a pcm_s16le ""{1}""", file, temp))
+            info.UseShellExecute = False
+            Using p As Process = Process.Start(info)
+                p.WaitForExit()
+                If p.ExitCode <> 0 Then Throw New IO.InvalidDataException()
+            End Using
+            Dim s As New WavStream(temp)
+            s.Temporary = temp
+            Return Register(s)
+        Catch ex As Exception
+            If IO.File.Exists(temp) Then IO.File.Delete(temp)
+            Return 0
+        End Try
+    End Function
+
+    Private Shared Function Register(ByVal s As Stream) As Integer
         SyncLock streams
             streams(nextHandle) = s
             nextHandle += 1
