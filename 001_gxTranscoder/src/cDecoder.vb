@@ -38,8 +38,8 @@ Public Class cDecoder
         strTempFile = OutputFileName
 
 
-        ' Every result falls through, and an error in the call is skipped, so this always
-        ' returns True.
+        ' Only deSuccessfull returns True; every other result, and an error in the call, gives
+        ' False.
         Select Case CType(DecodePacFile_dll(InputFileName, strTempFile), lpacDecoderReturn)
             Case lpacDecoderReturn.deCRCFaild
             Case lpacDecoderReturn.deDecoderConstructionFaild
@@ -47,12 +47,12 @@ Public Class cDecoder
             Case lpacDecoderReturn.deDecodingFailed
 
             Case lpacDecoderReturn.deSuccessfull
-
+                Return True
             Case lpacDecoderReturn.deFileOpenFailed
 
         End Select
 
-        Return True
+        Return False
     End Function
 
     Function DecoderSHN(ByVal strTempFile As String) As Boolean
@@ -160,6 +160,8 @@ Public Class cDecoder
         Dim strFileType As String = "."
         Dim strOExt As String = ""
         Dim w As WaveWriter
+        ' The MIDI branch's soundfont, freed with its stream.
+        Dim sampleFont As Integer
 
 
         myInfo = My.Computer.FileSystem.GetFileInfo(InputFileName)
@@ -175,99 +177,107 @@ Public Class cDecoder
         ' Keeps the output path so it can be restored at the end.
         strOExt = OutputFileName
 
-        Select Case myExt
-            Case ".mp3", ".mp2", ".mp1", ".wav", ".aiff", ".ogg", ".aif"
-                Handle = Bass.BASS_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE Or BASSFlag.BASS_SAMPLE_FLOAT)
+        ' A decoder that throws (an external tool that cannot be started) frees BASS before the
+        ' error reaches the caller, so the next Decode can initialise again.
+        Try
+            Select Case myExt
+                Case ".mp3", ".mp2", ".mp1", ".wav", ".aiff", ".ogg", ".aif"
+                    Handle = Bass.BASS_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE Or BASSFlag.BASS_SAMPLE_FLOAT)
 
-            Case ".flac"
-                Handle = BassFlac.BASS_FLAC_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
+                Case ".flac"
+                    Handle = BassFlac.BASS_FLAC_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
 
-            Case ".mpc", ".mpp", ".mp+"
-                Handle = BassMpc.BASS_MPC_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
+                Case ".mpc", ".mpp", ".mp+"
+                    Handle = BassMpc.BASS_MPC_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
 
-            Case ".wv"
-                Handle = BassWv.BASS_WV_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
+                Case ".wv"
+                    Handle = BassWv.BASS_WV_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
 
-            Case ".ape", ".apl"
-                Handle = BassApe.BASS_APE_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
+                Case ".ape", ".apl"
+                    Handle = BassApe.BASS_APE_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
 
-            Case ".wma", ".wmv"
-                Handle = BassWma.BASS_WMA_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
+                Case ".wma", ".wmv"
+                    Handle = BassWma.BASS_WMA_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
 
-            Case ".ac3"
-                Handle = BassAc3.BASS_AC3_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
-
-
-            Case ".ofr", ".ofs"
-                Handle = BassOfr.BASS_OFR_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
-
-
-            Case ".tta"
-                Handle = BassTta.BASS_TTA_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
+                Case ".ac3"
+                    Handle = BassAc3.BASS_AC3_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
 
 
-            Case ".spx"
-                Handle = BassSpx.BASS_SPX_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
+                Case ".ofr", ".ofs"
+                    Handle = BassOfr.BASS_OFR_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
 
 
-            Case ".mid", ".midi"
-
-                Handle = BassMidi.BASS_MIDI_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE, 0)
-
-                ' http://www.bass.radio42.com/help/html/3dbce5b0-608d-591c-4586-2c1afacf8743.htm
-
-                Dim sampleFont As Integer
-                ' The relative name is resolved against the current directory.
-                sampleFont = BassMidi.BASS_MIDI_FontInit("Chorium.SF2")
-
-                Dim midiFonts() As BASS_MIDI_FONT = _
-                    {
-                        New BASS_MIDI_FONT(sampleFont, -1, 0)
-                    }
-
-                BassMidi.BASS_MIDI_StreamSetFonts(Handle, midiFonts, midiFonts.Length)
+                Case ".tta"
+                    Handle = BassTta.BASS_TTA_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
 
 
-            Case ".pac"
+                Case ".spx"
+                    Handle = BassSpx.BASS_SPX_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE)
 
-                DecoderLPAC(strOExt)
-                ' The external tool writes the WAV itself, so the BASS read loop is skipped.
-                ' BASS was still initialised, and SkipStream frees it.
-                GoTo SkipStream
 
-            Case ".shn"
+                Case ".mid", ".midi"
 
-                DecoderSHN(strOExt)
-                GoTo SkipStream
+                    Handle = BassMidi.BASS_MIDI_StreamCreateFile(InputFileName, 0, 0, BASSFlag.BASS_STREAM_DECODE, 0)
 
-            Case ".m4a", ".aac"
+                    ' http://www.bass.radio42.com/help/html/3dbce5b0-608d-591c-4586-2c1afacf8743.htm
 
-                DecoderM4A(strOExt)
-                GoTo SkipStream
+                    ' The relative name is resolved against the current directory.
+                    sampleFont = BassMidi.BASS_MIDI_FontInit("Chorium.SF2")
 
-            Case ".als"
+                    Dim midiFonts() As BASS_MIDI_FONT = _
+                        {
+                            New BASS_MIDI_FONT(sampleFont, -1, 0)
+                        }
 
-                DecoderALS(strOExt)
-                GoTo SkipStream
+                    BassMidi.BASS_MIDI_StreamSetFonts(Handle, midiFonts, midiFonts.Length)
 
-            Case ".rka"
 
-                DecoderRKA(strOExt)
-                GoTo SkipStream
+                Case ".pac"
 
-            Case ".tak"
+                    ' A failed decode leaves Handle at 0, so Decode frees BASS and returns False below.
+                    If Not DecoderLPAC(strOExt) Then Exit Select
+                    ' The external tool writes the WAV itself, so the BASS read loop is skipped.
+                    ' BASS was still initialised, and SkipStream frees it.
+                    GoTo SkipStream
 
-                DecoderTAK(strOExt)
-                GoTo SkipStream
+                Case ".shn"
 
-        End Select
+                    DecoderSHN(strOExt)
+                    GoTo SkipStream
 
-        ' Extensions not listed above leave Handle at 0 and return False, as does a failed
-        ' stream creation.
+                Case ".m4a", ".aac"
+
+                    DecoderM4A(strOExt)
+                    GoTo SkipStream
+
+                Case ".als"
+
+                    DecoderALS(strOExt)
+                    GoTo SkipStream
+
+                Case ".rka"
+
+                    DecoderRKA(strOExt)
+                    GoTo SkipStream
+
+                Case ".tak"
+
+                    DecoderTAK(strOExt)
+                    GoTo SkipStream
+
+            End Select
+        Catch
+            Bass.BASS_Free()
+            Throw
+        End Try
+
+        ' Extensions not listed above leave Handle at 0 and return False, as do a failed
+        ' stream creation and a failed .pac decode.
         If Handle = 0 Then
 
 
             Bass.BASS_StreamFree(Handle)
+            BassMidi.BASS_MIDI_FontFree(sampleFont)
             Bass.BASS_Free()
 
             Return False
@@ -302,6 +312,7 @@ SkipStream:
 
             ' On the stream path this frees a second time, and the Try absorbs any failure.
             Bass.BASS_StreamFree(Handle)
+            BassMidi.BASS_MIDI_FontFree(sampleFont)
             Bass.BASS_Free()
 
 
@@ -313,8 +324,8 @@ SkipStream:
         Return True
     End Function
     Function GetDecoderSupportedFormats() As String
-        Dim strDsF As String = ".mp3,.mp2,.mp1,.wav,.aiff,.ogg,.flac,.mpc,.mpp,.mp+,.wv,.mp4,.aac,.m4a,.mov"
-        strDsF = strDsF & ",.ape,.apl,.spx,.cda,.shn,.pac,.als,.ofr,.ofs"
+        Dim strDsF As String = ".mp3,.mp2,.mp1,.wav,.aiff,.ogg,.flac,.mpc,.mpp,.mp+,.wv,.aac,.m4a"
+        strDsF = strDsF & ",.ape,.apl,.spx,.shn,.pac,.als,.ofr,.ofs"
         Return strDsF
     End Function
 End Class

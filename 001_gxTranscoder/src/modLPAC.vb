@@ -61,10 +61,10 @@ Module modLPAC
                                             ) As Long
     ''' <summary>
     ''' Returns the DLL's raw result narrowed to Integer. If the call raises an error, On Error
-    ''' Resume Next skips it and 0 is returned.
+    ''' Resume Next skips it and enEncoderConstructionFailed is returned.
     ''' </summary>
     Function EncodeLPAC(ByVal strInputFile As String, ByVal strOutputFile As String, ByVal Version As Integer, ByVal CompMode As Integer, ByVal JointStereo As Integer, ByVal RA As Integer) As Integer
-        Dim lngIsLPACFile As Long
+        Dim lngIsLPACFile As Long = lpacEncoderReturn.enEncoderConstructionFailed
         Dim strLog As String
         On Error Resume Next
         ' Whatever the caller passes, the DLL always receives version 6, so this argument has no
@@ -82,10 +82,10 @@ Module modLPAC
                                                ByVal strOutputFile As String) As Long
 
     ''' <summary>
-    ''' If the DLL cannot be called, the error is skipped and 0 is returned.
+    ''' If the DLL cannot be called, the error is skipped and deDecoderConstructionFaild is returned.
     ''' </summary>
     Function DecoderLPAC(ByVal strInputFile As String, ByVal strOutputFile As String) As Long
-        Dim i As Long
+        Dim i As Long = lpacDecoderReturn.deDecoderConstructionFaild
         On Error Resume Next
         i = DecodePacFile_dll(strInputFile, strOutputFile)
         Return i

@@ -85,6 +85,28 @@ Public Class DecoderTests
         Assert.Equal(CInt(lpacEncoderReturn.enEncodingFailed), EncodeLPAC(Data("tone.mp3"), output, 6, 1, 0, 0))
     End Sub
 
+    ' The library's copies in a folder without the codec, loaded in a domain of their own.
+    <Fact>
+    Public Sub LpacCallsWithoutTheCodecGiveAFailureCode()
+        Dim bin As String = Directory.CreateDirectory(Path.Combine(dir, "nocodec")).FullName
+        For Each f As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory, "*.dll")
+            IO.File.Copy(f, Path.Combine(bin, Path.GetFileName(f)))
+        Next
+        Dim domain As AppDomain = AppDomain.CreateDomain("nocodec", Nothing, New AppDomainSetup With {.ApplicationBase = bin})
+        Try
+            domain.DoCallBack(AddressOf CallLpac)
+            Assert.Equal(CInt(lpacEncoderReturn.enEncoderConstructionFailed), CInt(domain.GetData("encode")))
+            Assert.Equal(CLng(lpacDecoderReturn.deDecoderConstructionFaild), CLng(domain.GetData("decode")))
+        Finally
+            AppDomain.Unload(domain)
+        End Try
+    End Sub
+
+    Private Shared Sub CallLpac()
+        AppDomain.CurrentDomain.SetData("encode", EncodeLPAC("in.wav", "out.pac", 6, 1, 0, 0))
+        AppDomain.CurrentDomain.SetData("decode", modLPAC.DecoderLPAC("in.pac", "out.wav"))
+    End Sub
+
     <Fact>
     Public Sub DecodesAnM4aThroughTheEncoderFolder()
         Dim output As String = Path.Combine(dir, "m4a.wav")
@@ -110,11 +132,17 @@ Public Class DecoderTests
         Assert.InRange(info(3), 7000, 9000)
     End Sub
 
+    ' A foreign extension and a broken .pac give False; a missing external tool throws. None leaves
+    ' BASS initialised, so a WAV decodes after them.
     <Fact>
-    Public Sub AnExtensionDecodeDoesNotHandleGivesFalse()
-        Dim input As String = Path.Combine(dir, "a.xyz")
-        IO.File.WriteAllText(input, "x")
-        Assert.False(New cDecoder().initDecoder(input, Path.Combine(dir, "xyz.wav")))
+    Public Sub FailedDecodesLeaveBassFree()
+        For Each name As String In New String() {"a.xyz", "a.pac", "a.shn"}
+            IO.File.WriteAllText(Path.Combine(dir, name), "x")
+        Next
+        Assert.False(New cDecoder().initDecoder(Path.Combine(dir, "a.xyz"), Path.Combine(dir, "xyz.wav")))
+        Assert.False(New cDecoder().initDecoder(Path.Combine(dir, "a.pac"), Path.Combine(dir, "pac.wav")))
+        Assert.Throws(Of FileNotFoundException)(Function() New cDecoder().initDecoder(Path.Combine(dir, "a.shn"), Path.Combine(dir, "shn.wav")))
+        Assert.True(New cDecoder().initDecoder(WriteWav("in.wav", 8000, 1, 100), Path.Combine(dir, "out.wav")))
     End Sub
 
     <Fact>

@@ -96,6 +96,10 @@ Namespace AddOn.Midi
             Return 0
         End Function
 
+        Public Shared Function BASS_MIDI_FontFree(ByVal handle As Integer) As Boolean
+            Return False
+        End Function
+
         Public Shared Function BASS_MIDI_StreamSetFonts(ByVal handle As Integer, ByVal fonts() As BASS_MIDI_FONT, ByVal count As Integer) As Boolean
             Return False
         End Function

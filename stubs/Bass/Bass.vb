@@ -116,11 +116,17 @@ Public NotInheritable Class Bass
         End Sub
     End Class
 
+    Private Shared initialised As Boolean
+
+    ''' <summary>As BASS does, a second init before BASS_Free fails.</summary>
     Public Shared Function BASS_Init(ByVal device As Integer, ByVal freq As Integer, ByVal flags As BASSInit, ByVal win As IntPtr, ByVal clsid As Guid) As Boolean
+        If initialised Then Return False
+        initialised = True
         Return True
     End Function
 
     Public Shared Function BASS_Free() As Boolean
+        initialised = False
         Return True
     End Function
 
