@@ -16,13 +16,19 @@ public class EcsTests : IDisposable
 
 	public EcsTests()
 	{
+		server = Start(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "catalog.xml"), out url);
+	}
+
+	static EcsServer.Server Start(string catalog, out string url)
+	{
 		TcpListener l = new TcpListener(IPAddress.Loopback, 0);
 		l.Start();
 		int port = ((IPEndPoint)l.LocalEndpoint).Port;
 		l.Stop();
-		server = new EcsServer.Server(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "catalog.xml"));
-		server.Start(port);
+		EcsServer.Server s = new EcsServer.Server(catalog);
+		s.Start(port);
 		url = "http://127.0.0.1:" + port + "/onca/soap?Service=AWSECommerceService";
+		return s;
 	}
 
 	public void Dispose()
@@ -71,6 +77,27 @@ public class EcsTests : IDisposable
 		Assert.Contains("cart-id=" + cart.CartId, (string)cart.PurchaseURL);
 		Assert.Null(cart.ClearCart());
 		Assert.Null(cart.SubTotal);
+	}
+
+	// A cart call that fails after the same call once succeeded throws instead of handing back
+	// the earlier reply; an emptied cart reads as null.
+	[Theory]
+	[InlineData("CA")]
+	[InlineData("DE")]
+	[InlineData("FR")]
+	public void FailedCartCallsThrowInsteadOfAnEarlierReply(string locale)
+	{
+		dynamic cart = Make(locale, "CartRequest");
+		string id = cart.CreateCart("B000000001")[0].CartItemId;
+		cart.AddToCart("B000000002");
+		cart.ModifyCart(new[] { id }, new[] { "2" });
+		cart.ClearCart();
+		Assert.Null(cart.GetCart());
+		Assert.Null(cart.SubTotal);
+		server.Stop();
+		foreach (Func<object> call in new Func<object>[] { () => cart.CreateCart("B000000001"), () => cart.AddToCart("B000000002"),
+			() => cart.ModifyCart(new[] { id }, new[] { "2" }), () => cart.GetCart(), () => cart.ClearCart() })
+			Assert.Equal("Server Error - no response received", Assert.Throws<Exception>(call).Message);
 	}
 
 	[Theory]
@@ -135,6 +162,25 @@ public class EcsTests : IDisposable
 		Assert.Equal("Error - Lengths of parameter arrays don't match", Assert.Throws<Exception>(() => cart.ModifyCart(new[] { "U1" }, new[] { "1", "2" })).Message);
 	}
 
+	// What an ASP.NET host gives a page: the application's paths and a current request; then the
+	// request's call with useCache true.
+	static object Cached(dynamic r, string name, string id)
+	{
+		string dir = AppDomain.CurrentDomain.BaseDirectory;
+		AppDomain.CurrentDomain.SetData(".appPath", dir);
+		AppDomain.CurrentDomain.SetData(".appVPath", "/");
+		AppDomain.CurrentDomain.SetData(".hostingVirtualPath", "/");
+		AppDomain.CurrentDomain.SetData(".hostingInstallDir", dir);
+		HttpContext.Current = new HttpContext(new HttpRequest("", "http://localhost/", ""), new HttpResponse(TextWriter.Null));
+		switch (name)
+		{
+			case "NodePathRequest": return Rows(r.GetNodePath(id, true));
+			case "NodeChildrenRequest": return Rows(r.GetNodeChildren(id, true));
+			case "SimilarItemsRequest": return ((object[])r.GetSimilarItems(id, true).Item).Length;
+			default: return r.GetItemDetails(id, true).ASIN;
+		}
+	}
+
 	// With useCache true, the second call is answered from the ASP.NET cache: the server is gone by then.
 	[Theory]
 	[InlineData("CA", "NodePathRequest", "1100")]
@@ -153,24 +199,33 @@ public class EcsTests : IDisposable
 	[InlineData("DE", "ItemDetailsRequest", "B000000004")]
 	public void CachedCallsDoNotReachTheServer(string locale, string name, string id)
 	{
-		string dir = AppDomain.CurrentDomain.BaseDirectory;
-		AppDomain.CurrentDomain.SetData(".appPath", dir);
-		AppDomain.CurrentDomain.SetData(".appVPath", "/");
-		AppDomain.CurrentDomain.SetData(".hostingVirtualPath", "/");
-		AppDomain.CurrentDomain.SetData(".hostingInstallDir", dir);
-		HttpContext.Current = new HttpContext(new HttpRequest("", "http://localhost/", ""), new HttpResponse(TextWriter.Null));
-		Func<object> call = () => {
-			dynamic r = Make(locale, name);
-			switch (name)
-			{
-				case "NodePathRequest": return Rows(r.GetNodePath(id, true));
-				case "NodeChildrenRequest": return Rows(r.GetNodeChildren(id, true));
-				case "SimilarItemsRequest": return ((object[])r.GetSimilarItems(id, true).Item).Length;
-				default: return r.GetItemDetails(id, true).ASIN;
-			}
-		};
-		object first = call();
+		object first = Cached(Make(locale, name), name, id);
 		server.Stop();
-		Assert.Equal(first, call());
+		Assert.Equal(first, Cached(Make(locale, name), name, id));
+	}
+
+	// Two locales asking for the same id each keep their own cache entry.
+	[Theory]
+	[InlineData("JP", "UK", "NodePathRequest", "1110")]
+	[InlineData("UK", "US", "NodeChildrenRequest", "1100")]
+	[InlineData("CA", "US", "SimilarItemsRequest", "B000000002")]
+	public void EachLocaleHasItsOwnCacheEntries(string first, string second, string name, string id)
+	{
+		Assert.Equal(Cached(Make(first, name), name, id), Cached(Make(second, name), name, id));
+	}
+
+	// An error answer is not cached: once the item is in the catalog, the next call finds it.
+	[Fact]
+	public void ErrorAnswersAreNotCached()
+	{
+		string empty = Path.GetTempFileName(), before;
+		File.WriteAllText(empty, "<catalog/>");
+		EcsServer.Server s = Start(empty, out before);
+		File.Delete(empty);
+		dynamic r = Make("UK", "SimilarItemsRequest");
+		Proxy(r).Url = before;
+		Assert.Equal("B000000003 is not a valid value for ItemId.", Assert.Throws<Exception>(() => Cached(r, "SimilarItemsRequest", "B000000003")).Message);
+		s.Stop();
+		Assert.Equal(1, Cached(Make("UK", "SimilarItemsRequest"), "SimilarItemsRequest", "B000000003"));
 	}
 }

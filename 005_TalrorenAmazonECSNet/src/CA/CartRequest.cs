@@ -15,7 +15,8 @@ namespace Talroren.AmazonECSNet.CA {
 	public sealed class CartRequest : Request {
 
 		/// <summary>
-		/// Each response field keeps the last reply of its kind. The request objects below are
+		/// Each response field keeps the last reply of its kind, or null after a failed call, so
+		/// a stale reply is never read as a new one. The request objects below are
 		/// reused by every call and refilled before each send.
 		/// </summary>
 		private CartAddResponse cartAddResponse;
@@ -117,12 +118,13 @@ namespace Talroren.AmazonECSNet.CA {
 
 			this.cartCreate.Request = new CartCreateRequest[1] {this.cartCreateRequest};
 		
-			// A failed call is only written to the console here. A null response becomes an
+			// A failed call is written to the console and leaves no response, which becomes an
 			// exception below.
 			try {				
 				this.cartCreateResponse = this.amazonService.CartCreate(this.cartCreate);
 			} catch(Exception exc) {
 				Console.WriteLine(exc.ToString());		
+				this.cartCreateResponse = null;
 			}
 
 			Cart[] carts = this.cartCreateResponse == null ? null : this.cartCreateResponse.Cart;
@@ -198,6 +200,7 @@ namespace Talroren.AmazonECSNet.CA {
 				this.cartAddResponse = this.amazonService.CartAdd(this.cartAdd);
 			} catch(Exception exc) {
 				Console.WriteLine(exc.ToString());		
+				this.cartAddResponse = null;
 			}
 
 			Cart[] carts = this.cartAddResponse == null ? null : this.cartAddResponse.Cart;
@@ -257,6 +260,7 @@ namespace Talroren.AmazonECSNet.CA {
 				this.cartGetResponse = this.amazonService.CartGet(this.cartGet);
 			} catch(Exception exc) {
 				Console.WriteLine(exc.ToString());		
+				this.cartGetResponse = null;
 			}
 
 			Cart[] carts = this.cartGetResponse == null ? null : this.cartGetResponse.Cart;
@@ -270,7 +274,8 @@ namespace Talroren.AmazonECSNet.CA {
 				Cart cart = carts[0];
 				if (cart != null) {
 					this.purchaseURL = cart.PurchaseURL;
-					this.subTotal = cart.SubTotal.FormattedPrice;
+					// An empty cart's reply has no subtotal.
+					this.subTotal = cart.SubTotal == null ? null : cart.SubTotal.FormattedPrice;
 					CartItems cis = cart.CartItems;
 					if (cis != null) {
 						CartItem[] CIArray = cis.CartItem;
@@ -335,6 +340,7 @@ namespace Talroren.AmazonECSNet.CA {
 				this.cartModifyResponse = this.amazonService.CartModify(this.cartModify);
 			} catch(Exception exc) {
 				Console.WriteLine(exc.ToString());		
+				this.cartModifyResponse = null;
 			}
 
 			Cart[] carts = this.cartModifyResponse == null ? null : this.cartModifyResponse.Cart;
@@ -348,8 +354,7 @@ namespace Talroren.AmazonECSNet.CA {
 				Cart cart = carts[0];
 				if (cart != null) {
 					// Reset first, so a reply without a link or subtotal leaves null rather than a
-					// value from an earlier call. This is the only method that checks SubTotal for
-					// null.
+					// value from an earlier call.
 					this.purchaseURL = null;
 					this.subTotal = null;
 					if (cart.PurchaseURL != null) {
@@ -399,6 +404,7 @@ namespace Talroren.AmazonECSNet.CA {
 				this.cartClearResponse = this.amazonService.CartClear(this.cartClear);
 			} catch(Exception exc) {
 				Console.WriteLine(exc.ToString());		
+				this.cartClearResponse = null;
 			}
 
 			Cart[] carts = this.cartClearResponse == null ? null : this.cartClearResponse.Cart;

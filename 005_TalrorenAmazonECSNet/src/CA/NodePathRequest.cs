@@ -61,12 +61,13 @@ namespace Talroren.AmazonECSNet.CA
             //If we should use a cache then create a key and see if our response is cached
             if (useCache)
             {
-                // The key holds only the node id. The raw response is cached, not the table, so
+                // The key holds the locale and the node id. The raw response is cached, not the table, so
                 // the table is rebuilt on every cache hit.
-                string key = "node_path_" + nodeId;
+                string key = "CA_node_path_" + nodeId;
                 
                 //If the object is not cached create it, otherwise retrieve it
-                if (HttpContext.Current.Cache[key] == null)
+                object cached = HttpContext.Current.Cache[key];
+                if (cached == null)
                 {                
                     // Absolute expiry is 24 hours from insertion. TimeSpan.Zero means no sliding
                     // renewal, so reads do not extend the entry's life.
@@ -76,7 +77,8 @@ namespace Talroren.AmazonECSNet.CA
                         browseNodeLookupResponse = amazonService.BrowseNodeLookup(browseNodeLookup);
                     
                         //Cache the response and set a cache to timeout after 24 hours
-                        HttpContext.Current.Cache.Insert(key, browseNodeLookupResponse, null, System.DateTime.Now.AddHours(24), System.TimeSpan.Zero);
+                        if (browseNodeLookupResponse.BrowseNodes != null && browseNodeLookupResponse.BrowseNodes[0].Request.Errors == null)
+                            HttpContext.Current.Cache.Insert(key, browseNodeLookupResponse, null, System.DateTime.Now.AddHours(24), System.TimeSpan.Zero);
                     }
                     catch (Exception e)
                     {
@@ -87,7 +89,7 @@ namespace Talroren.AmazonECSNet.CA
                 }
                 else
                 {
-                    browseNodeLookupResponse = (BrowseNodeLookupResponse) HttpContext.Current.Cache[key];
+                    browseNodeLookupResponse = (BrowseNodeLookupResponse) cached;
                 }
             }
             else

@@ -5,7 +5,7 @@ namespace Talroren.AmazonECSNet.CA {
 
     /// <summary>
     /// Wraps one SimilarityLookup call for a single item, optionally keeping the raw response in
-    /// the ASP.NET cache keyed by the item id.
+    /// the ASP.NET cache keyed by the locale and the item id.
     /// </summary>
     public sealed class SimilarItemsRequest : Request {
 
@@ -25,13 +25,15 @@ namespace Talroren.AmazonECSNet.CA {
             similarityLookup.Request = new SimilarityLookupRequest[1]{similarityLookupRequest};
 
             if (useCache) {
-                string itemIdAndType = "similar_items_to_" + ASIN;
+                string itemIdAndType = "CA_similar_items_to_" + ASIN;
                 // Requires an active HTTP request; HttpContext.Current is null outside one.
-                if (HttpContext.Current.Cache[itemIdAndType] == null) {
+                object cached = HttpContext.Current.Cache[itemIdAndType];
+                if (cached == null) {
                     try {
                         similarityLookupResponse = amazonService.SimilarityLookup(similarityLookup);
                         //add to cache for 24 hours
-                        HttpContext.Current.Cache.Insert(itemIdAndType, similarityLookupResponse, null, System.DateTime.Now.AddHours(24), System.TimeSpan.Zero);
+                        if (similarityLookupResponse.Items != null && similarityLookupResponse.Items[0].Request.Errors == null)
+                            HttpContext.Current.Cache.Insert(itemIdAndType, similarityLookupResponse, null, System.DateTime.Now.AddHours(24), System.TimeSpan.Zero);
                     }
                     catch (Exception e) {
                         // Rethrowing with e.ToString() keeps the original type and stack only as
@@ -40,7 +42,7 @@ namespace Talroren.AmazonECSNet.CA {
                     }
                 }
                 else {
-                    similarityLookupResponse = (SimilarityLookupResponse) HttpContext.Current.Cache[itemIdAndType];
+                    similarityLookupResponse = (SimilarityLookupResponse) cached;
                 }
             }
             else {

@@ -14,7 +14,7 @@ namespace Talroren.AmazonECSNet.DE
 		/// <summary>
 		/// These objects are created once per instance and reused. Each method reassigns the fields
 		/// it sends before calling the service, so request values from an earlier call are not
-		/// resent.
+		/// resent. A response field is null after a failed call, so a stale reply is never read.
 		/// </summary>
 		CartAdd cartAdd = new CartAdd();
 		CartAddRequest cartAddRequest = new CartAddRequest();
@@ -151,9 +151,10 @@ namespace Talroren.AmazonECSNet.DE
 			catch (Exception e)
 			{
 				System.Console.WriteLine(e.ToString());
+				cartCreateResponse = null;
 			}
 
-			Cart[] cart = cartCreateResponse.Cart;
+			Cart[] cart = cartCreateResponse == null ? null : cartCreateResponse.Cart;
 
 			if (cart == null)
 			{
@@ -255,9 +256,10 @@ namespace Talroren.AmazonECSNet.DE
 			catch (Exception e)
 			{
 				System.Console.WriteLine(e.ToString());
+				cartAddResponse = null;
 			}
 
-			Cart[] cart = cartAddResponse.Cart;
+			Cart[] cart = cartAddResponse == null ? null : cartAddResponse.Cart;
 
 			if (cart == null)
 			{
@@ -339,9 +341,10 @@ namespace Talroren.AmazonECSNet.DE
 			catch (Exception e)
 			{
 				System.Console.WriteLine(e.ToString());
+				cartGetResponse = null;
 			}
 
-			Cart[] cart = cartGetResponse.Cart;
+			Cart[] cart = cartGetResponse == null ? null : cartGetResponse.Cart;
 
 			if (cart == null)
 			{
@@ -360,7 +363,7 @@ namespace Talroren.AmazonECSNet.DE
 				{
 					// Refreshes both values from the server's current cart.
 					purchaseURL = cartTemp.PurchaseURL;
-					subTotal = cartTemp.SubTotal.FormattedPrice;
+					subTotal = cartTemp.SubTotal == null ? null : cartTemp.SubTotal.FormattedPrice;
 
 					CartItems tempCartItems = cartTemp.CartItems;
 
@@ -448,9 +451,10 @@ namespace Talroren.AmazonECSNet.DE
 			catch (Exception e)
 			{
 				System.Console.WriteLine(e.ToString());
+				cartModifyResponse = null;
 			}
 
-			Cart[] cart = cartModifyResponse.Cart;
+			Cart[] cart = cartModifyResponse == null ? null : cartModifyResponse.Cart;
 
 			if (cart == null)
 			{
@@ -468,8 +472,8 @@ namespace Talroren.AmazonECSNet.DE
 				if (cartTemp != null)
 				{
 					// Both are cleared first, so a value missing from this response stays null
-					// instead of keeping one from an earlier call. Unlike CreateCart, AddToCart
-					// and GetCart, this method tolerates a null SubTotal.
+					// instead of keeping one from an earlier call. Like GetCart, this method
+					// tolerates a null SubTotal.
 					purchaseURL = null;
 					subTotal = null;
 
@@ -539,9 +543,10 @@ namespace Talroren.AmazonECSNet.DE
 			catch (Exception e)
 			{
 				System.Console.WriteLine(e.ToString());
+				cartClearResponse = null;
 			}
 
-			Cart[] cart = cartClearResponse.Cart;
+			Cart[] cart = cartClearResponse == null ? null : cartClearResponse.Cart;
 
 			if (cart == null)
 			{

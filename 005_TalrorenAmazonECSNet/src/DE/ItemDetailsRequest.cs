@@ -72,13 +72,15 @@ namespace Talroren.AmazonECSNet.DE
 			{
 				// The cache is reached through HttpContext.Current, so passing true for useCache
 				// needs a current ASP.NET request.
-				if(HttpContext.Current.Cache[key] == null)
+				object cached = HttpContext.Current.Cache[key];
+				if(cached == null)
 				{
 					try
 					{
 						itemLookupResponse = amazonService.ItemLookup(itemLookup);
 						// Entries expire 24 hours after insertion, however often they are read.
-						HttpContext.Current.Cache.Insert(key, itemLookupResponse, null, DateTime.Now.AddHours(24.0), System.Web.Caching.Cache.NoSlidingExpiration);
+						if (itemLookupResponse.Items != null && itemLookupResponse.Items[0].Request.Errors == null)
+							HttpContext.Current.Cache.Insert(key, itemLookupResponse, null, DateTime.Now.AddHours(24.0), System.Web.Caching.Cache.NoSlidingExpiration);
 					}
 					catch (Exception e)
 					{
@@ -90,7 +92,7 @@ namespace Talroren.AmazonECSNet.DE
 				}
 				else
 				{
-					itemLookupResponse = (ItemLookupResponse)HttpContext.Current.Cache[key];
+					itemLookupResponse = (ItemLookupResponse)cached;
 				}
 			}
 			else

@@ -24,15 +24,17 @@ namespace Talroren.AmazonECSNet.FR
 			{
 				// The key includes the node id, so each node's response is cached separately;
 				// HttpContext.Current must exist, so caching works only inside a web request.
-				String cacheKey = "node_children_" + nodeId;
-				if (HttpContext.Current.Cache[cacheKey] == null) 
+				String cacheKey = "FR_node_children_" + nodeId;
+				object cached = HttpContext.Current.Cache[cacheKey];
+				if (cached == null) 
 				{
 					try 
 					{
 						browseNodeLookupResponse = amazonService.BrowseNodeLookup(browseNodeLookup);
 						// Expires 24 hours after insertion; TimeSpan.Zero turns off sliding
 						// expiration, so reads do not extend it.
-						HttpContext.Current.Cache.Insert(cacheKey,browseNodeLookupResponse,null,DateTime.Now.AddHours(24),TimeSpan.Zero);
+						if (browseNodeLookupResponse.BrowseNodes != null && browseNodeLookupResponse.BrowseNodes[0].Request.Errors == null)
+							HttpContext.Current.Cache.Insert(cacheKey,browseNodeLookupResponse,null,DateTime.Now.AddHours(24),TimeSpan.Zero);
 					} 
 					catch (Exception e) 
 					{
@@ -43,7 +45,7 @@ namespace Talroren.AmazonECSNet.FR
 				} 
 				else 
 				{
-					browseNodeLookupResponse = (BrowseNodeLookupResponse)HttpContext.Current.Cache[cacheKey];
+					browseNodeLookupResponse = (BrowseNodeLookupResponse)cached;
 				}
 			} 
 			else 

@@ -37,19 +37,21 @@ namespace Talroren.AmazonECSNet.FR
 			if(useCache)
 			{
 				//set cache key
-				string cacheKey = "node_path_" + nodeId;
+				string cacheKey = "FR_node_path_" + nodeId;
 				// With useCache set, this needs a live ASP.NET request, since Current is read
 				// without a null check.
 				System.Web.HttpContext Current = System.Web.HttpContext.Current;
 
 				//if not in cache
-				if(Current.Cache[cacheKey] == null)
+				object cached = Current.Cache[cacheKey];
+				if(cached == null)
 				{
 					try
 					{                  
 						browseNodeLookupResponse = amazonService.BrowseNodeLookup(browseNodeLookup);
 						// Kept for 24 hours from now, with no sliding renewal.
-						Current.Cache.Insert(cacheKey, browseNodeLookupResponse, (System.Web.Caching.CacheDependency)null, System.DateTime.Now.AddHours(24),System.TimeSpan.Zero);
+						if (browseNodeLookupResponse.BrowseNodes != null && browseNodeLookupResponse.BrowseNodes[0].Request.Errors == null)
+							Current.Cache.Insert(cacheKey, browseNodeLookupResponse, (System.Web.Caching.CacheDependency)null, System.DateTime.Now.AddHours(24),System.TimeSpan.Zero);
 					}
 					catch(Exception ex)
 					{
@@ -61,7 +63,7 @@ namespace Talroren.AmazonECSNet.FR
 				//otherwise fetch from cache
 				else
 				{
-					browseNodeLookupResponse = ((BrowseNodeLookupResponse)Current.Cache[cacheKey]);
+					browseNodeLookupResponse = ((BrowseNodeLookupResponse)cached);
 				}
 			}
 			else

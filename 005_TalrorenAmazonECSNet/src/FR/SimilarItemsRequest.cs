@@ -25,17 +25,19 @@ namespace Talroren.AmazonECSNet.FR
 
 			if(useCache) 
 			{    
-				// One key per product code, shared by every request in the application.
-				string cachename = "similar_items_to_" + ASIN; 
-				if(HttpContext.Current.Cache[cachename] == null)
+				// One key per locale and product code, shared by every request in the application.
+				string cachename = "FR_similar_items_to_" + ASIN; 
+				object cached = HttpContext.Current.Cache[cachename];
+				if(cached == null)
 				{
 					try
 					{
 						similarityLookupResponse = amazonService.SimilarityLookup(similarityLookup);
 						// The entry expires 24 hours after insertion however often it is read;
-						// TimeSpan.Zero means no sliding expiration. Failed calls are never
-						// cached.
-						HttpContext.Current.Cache.Insert(cachename, similarityLookupResponse, null, DateTime.Now.AddHours(24), TimeSpan.Zero);
+						// TimeSpan.Zero means no sliding expiration. Failed calls and error
+						// responses are never cached.
+						if (similarityLookupResponse.Items != null && similarityLookupResponse.Items[0].Request.Errors == null)
+							HttpContext.Current.Cache.Insert(cachename, similarityLookupResponse, null, DateTime.Now.AddHours(24), TimeSpan.Zero);
 					}
 					catch(Exception ex) 
 					{
@@ -45,7 +47,7 @@ namespace Talroren.AmazonECSNet.FR
 					}
 				}
 				else
-					similarityLookupResponse = (SimilarityLookupResponse)HttpContext.Current.Cache[cachename];
+					similarityLookupResponse = (SimilarityLookupResponse)cached;
 			}
 			else
 			{

@@ -36,15 +36,17 @@ namespace Talroren.AmazonECSNet.JP
 
 			if (useCache)
 			{
-				// Cached for 24 hours from the fetch under a key holding only the node id; a call
-				// that throws caches nothing.
-				string cacheKey = "node_path_"+nodeId;
-				if (HttpContext.Current.Cache[cacheKey] == null)
+				// Cached for 24 hours from the fetch under a key holding the locale and the node id;
+				// a call that throws or answers with an error caches nothing.
+				string cacheKey = "JP_node_path_"+nodeId;
+				object cached = HttpContext.Current.Cache[cacheKey];
+				if (cached == null)
 				{
 					try
 					{
 						browseNodeLookupResponse = amazonService.BrowseNodeLookup(browseNodeLookup);
-						HttpContext.Current.Cache.Insert(cacheKey, browseNodeLookupResponse, null, System.DateTime.Now.AddHours(24), System.TimeSpan.Zero);
+						if (browseNodeLookupResponse.BrowseNodes != null && browseNodeLookupResponse.BrowseNodes[0].Request.Errors == null)
+							HttpContext.Current.Cache.Insert(cacheKey, browseNodeLookupResponse, null, System.DateTime.Now.AddHours(24), System.TimeSpan.Zero);
 					}
 					catch (Exception ex)
 					{
@@ -53,7 +55,7 @@ namespace Talroren.AmazonECSNet.JP
 				}
 				else
 				{
-					browseNodeLookupResponse = (Talroren.AmazonECSNet.JP.WebServices.BrowseNodeLookupResponse)HttpContext.Current.Cache[cacheKey];
+					browseNodeLookupResponse = (Talroren.AmazonECSNet.JP.WebServices.BrowseNodeLookupResponse)cached;
 				}
 			}
 			else
@@ -68,8 +70,7 @@ namespace Talroren.AmazonECSNet.JP
 				}
 			}
 
-			// Cached and fresh responses pass the same checks, so a cached error keeps throwing
-			// until it expires.
+			// Cached and fresh responses pass the same checks.
 			WebServices.BrowseNodes[] resBrowseNodes = browseNodeLookupResponse.BrowseNodes;			
 			if (resBrowseNodes == null)
 			{

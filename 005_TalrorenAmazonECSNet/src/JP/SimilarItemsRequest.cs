@@ -44,18 +44,19 @@ namespace Talroren.AmazonECSNet.JP
 
 			if(useCache)
 			{
-				// The key depends on the ASIN alone, so B00000J450 gives
-				// similar_items_to_B00000J450. A current HTTP request is required.
-				string cacheIdentifier = "similar_items_to_"+ASIN;
-				if(HttpContext.Current.Cache[cacheIdentifier]==null)
+				// The key depends on the locale and the ASIN, so B00000J450 gives
+				// JP_similar_items_to_B00000J450. A current HTTP request is required.
+				string cacheIdentifier = "JP_similar_items_to_"+ASIN;
+				object cached = HttpContext.Current.Cache[cacheIdentifier];
+				if(cached==null)
 				{
 					try
 					{
 						similarityLookupResponse =      amazonService.SimilarityLookup( similarityLookup);
-						// The response is cached before the error checks below, so an error
-						// response is rethrown on every hit until the absolute 24-hour expiry.
-						// TimeSpan.Zero means no sliding.
-						HttpContext.Current.Cache.Insert(cacheIdentifier,similarityLookupResponse,null,DateTime.Now.AddHours(24),TimeSpan.Zero);
+						// Only a response without errors is cached, until the absolute 24-hour
+						// expiry. TimeSpan.Zero means no sliding.
+						if (similarityLookupResponse.Items != null && similarityLookupResponse.Items[0].Request.Errors == null)
+							HttpContext.Current.Cache.Insert(cacheIdentifier,similarityLookupResponse,null,DateTime.Now.AddHours(24),TimeSpan.Zero);
 					}
 					catch(Exception exc)
 					{
@@ -66,8 +67,7 @@ namespace Talroren.AmazonECSNet.JP
 				}
 				else
 				{
-					similarityLookupResponse = (WebServices.SimilarityLookupResponse)HttpContext.
-						Current.Cache[cacheIdentifier];
+					similarityLookupResponse = (WebServices.SimilarityLookupResponse)cached;
 				}
 			}
 			else

@@ -31,9 +31,10 @@ namespace Talroren.AmazonECSNet.JP
  
 			if(useCache) 
 			{
-				// For example, node id "123" gives the key "node_children_123".
-				string cacheId = "node_children_" + nodeId;
-				if (HttpContext.Current.Cache[cacheId] == null)
+				// For example, node id "123" gives the key "JP_node_children_123".
+				string cacheId = "JP_node_children_" + nodeId;
+				object cached = HttpContext.Current.Cache[cacheId];
+				if (cached == null)
 				{
 					try
 					{
@@ -41,7 +42,8 @@ namespace Talroren.AmazonECSNet.JP
 						// The entry expires 24 hours after insertion, and TimeSpan.Zero means
 						// reads never extend it. The raw response is stored, so the table is
 						// rebuilt on every hit.
-						HttpContext.Current.Cache.Insert(cacheId, browseNodeLookupResponse, null , System.DateTime.Now.AddHours(24), System.TimeSpan.Zero );
+						if (browseNodeLookupResponse.BrowseNodes != null && browseNodeLookupResponse.BrowseNodes[0].Request.Errors == null)
+							HttpContext.Current.Cache.Insert(cacheId, browseNodeLookupResponse, null , System.DateTime.Now.AddHours(24), System.TimeSpan.Zero );
 					}
 					catch(System.Exception caught)
 					{
@@ -52,7 +54,7 @@ namespace Talroren.AmazonECSNet.JP
 				}  
 				else
 				{
-					browseNodeLookupResponse = (BrowseNodeLookupResponse)HttpContext.Current.Cache[cacheId];
+					browseNodeLookupResponse = (BrowseNodeLookupResponse)cached;
 				}
 			}
 			else

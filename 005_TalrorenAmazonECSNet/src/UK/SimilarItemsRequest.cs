@@ -44,18 +44,19 @@ namespace Talroren.AmazonECSNet.UK
 
 			if(useCache)
 			{
-				// The key holds only the ASIN, so B00000J450 gives similar_items_to_B00000J450.
+				// The key holds the locale and the ASIN, so B00000J450 gives UK_similar_items_to_B00000J450.
 				// Needs a current HTTP request.
-				string cacheIdentifier = "similar_items_to_"+ASIN;
-				if(HttpContext.Current.Cache[cacheIdentifier]==null)
+				string cacheIdentifier = "UK_similar_items_to_"+ASIN;
+				object cached = HttpContext.Current.Cache[cacheIdentifier];
+				if(cached==null)
 				{
 					try
 					{
 						similarityLookupResponse =      amazonService.SimilarityLookup( similarityLookup);
-						// The response is stored before its errors are checked, so an error
-						// response is thrown again on each hit for 24 hours. The expiry is
+						// Only a response without errors is stored, for 24 hours. The expiry is
 						// absolute; TimeSpan.Zero turns off sliding expiry.
-						HttpContext.Current.Cache.Insert(cacheIdentifier,similarityLookupResponse,null,DateTime.Now.AddHours(24),TimeSpan.Zero);
+						if (similarityLookupResponse.Items != null && similarityLookupResponse.Items[0].Request.Errors == null)
+							HttpContext.Current.Cache.Insert(cacheIdentifier,similarityLookupResponse,null,DateTime.Now.AddHours(24),TimeSpan.Zero);
 					}
 					catch(Exception exc)
 					{
@@ -66,8 +67,7 @@ namespace Talroren.AmazonECSNet.UK
 				}
 				else
 				{
-					similarityLookupResponse = (WebServices.SimilarityLookupResponse)HttpContext.
-						Current.Cache[cacheIdentifier];
+					similarityLookupResponse = (WebServices.SimilarityLookupResponse)cached;
 				}
 			}
 			else

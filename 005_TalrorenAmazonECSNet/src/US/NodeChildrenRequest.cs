@@ -34,15 +34,17 @@ namespace Talroren.AmazonECSNet.US{
         // The cache path needs a current HTTP request, since HttpContext.Current is null outside
         // one.
         if(useCache){
-            string strKey = "node_children_" + nodeId;
-            if (HttpContext.Current.Cache[strKey] == null){
+            string strKey = "US_node_children_" + nodeId;
+            object cached = HttpContext.Current.Cache[strKey];
+            if (cached == null){
                 try{
                     browseNodeLookupResponse = amazonService.BrowseNodeLookup(browseNodeLookup);
                     // Absolute expiry 24 hours after insert; TimeSpan.Zero turns off sliding
-                    // expiry, so reads don't extend it. The whole response is cached, so any error
-                    // it carries is thrown again on each cache hit.
-                    HttpContext.Current.Cache.Insert(strKey, browseNodeLookupResponse, null,
-                          DateTime.Now.AddHours(24.0), TimeSpan.Zero);
+                    // expiry, so reads don't extend it. A response that carries an error is not
+                    // cached, so the next call asks again.
+                    if (browseNodeLookupResponse.BrowseNodes != null && browseNodeLookupResponse.BrowseNodes[0].Request.Errors == null)
+                        HttpContext.Current.Cache.Insert(strKey, browseNodeLookupResponse, null,
+                              DateTime.Now.AddHours(24.0), TimeSpan.Zero);
                 }catch(Exception  e){
                     // Callers only ever get a plain Exception whose message holds the full text of
                     // the original.
@@ -51,7 +53,7 @@ namespace Talroren.AmazonECSNet.US{
             }
             else
                 browseNodeLookupResponse =
-                        (WebServices.BrowseNodeLookupResponse)HttpContext.Current.Cache[strKey];
+                        (WebServices.BrowseNodeLookupResponse)cached;
         }else{
             try{
                 browseNodeLookupResponse = amazonService.BrowseNodeLookup(browseNodeLookup);

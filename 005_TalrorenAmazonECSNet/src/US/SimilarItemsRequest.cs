@@ -35,16 +35,18 @@ namespace Talroren.AmazonECSNet.US
 
 			if (useCache)
 			{
-				// The key holds only the ASIN, so a hit skips the service call entirely.
-				string cacheKey = "similar_items_to_"+ASIN;
-				if (HttpContext.Current.Cache[cacheKey] == null)
+				// The key holds the locale and the ASIN, so a hit skips the service call entirely.
+				string cacheKey = "US_similar_items_to_"+ASIN;
+				object cached = HttpContext.Current.Cache[cacheKey];
+				if (cached == null)
 				{
 					try
 					{
 						similarityLookupResponse = amazonService.SimilarityLookup(similarityLookup);
 						// Expires 24 hours after the fetch with no sliding window; a call that
-						// throws caches nothing.
-						HttpContext.Current.Cache.Insert(cacheKey, similarityLookupResponse, null, System.DateTime.Now.AddHours(24), System.TimeSpan.Zero);
+						// throws or answers with an error caches nothing.
+						if (similarityLookupResponse.Items != null && similarityLookupResponse.Items[0].Request.Errors == null)
+							HttpContext.Current.Cache.Insert(cacheKey, similarityLookupResponse, null, System.DateTime.Now.AddHours(24), System.TimeSpan.Zero);
 					}
 					catch (Exception ex)
 					{
@@ -53,7 +55,7 @@ namespace Talroren.AmazonECSNet.US
 				}
 				else
 				{
-					similarityLookupResponse = (Talroren.AmazonECSNet.US.WebServices.SimilarityLookupResponse)HttpContext.Current.Cache[cacheKey];
+					similarityLookupResponse = (Talroren.AmazonECSNet.US.WebServices.SimilarityLookupResponse)cached;
 				}
 			}
 			else
@@ -68,8 +70,7 @@ namespace Talroren.AmazonECSNet.US
 				}
 			}
 
-			// Cached and fresh responses pass the same checks, so a cached response carrying an
-			// error keeps throwing until it expires.
+			// Cached and fresh responses pass the same checks.
 			WebServices.Items[] items = similarityLookupResponse.Items;			
 			if (items == null)
 			{
