@@ -16,10 +16,10 @@ Public Class Helper
 
     Public Function GetShortName(ByVal strFilename As String) As String
         On Error Resume Next
-        Dim strSuffix As String = ""
+        Dim strName As String = ""
         Dim myInfo As New FileInfo(strFilename)
-        strSuffix = myInfo.Name.ToString
-        Return strSuffix
+        strName = myInfo.Name.ToString
+        Return strName
     End Function
 
     ''' <summary>
@@ -28,10 +28,10 @@ Public Class Helper
     ''' </summary>
     Public Function GetPath(ByVal strFilename As String) As String
         On Error Resume Next
-        Dim strSuffix As String = ""
+        Dim strPath As String = ""
         Dim myInfo As New System.IO.FileInfo(strFilename)
-        strSuffix = myInfo.DirectoryName.ToString
-        Return strSuffix
+        strPath = myInfo.DirectoryName.ToString
+        Return strPath
     End Function
 
 

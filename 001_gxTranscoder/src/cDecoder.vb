@@ -32,7 +32,6 @@ Public Class cDecoder
 
     Function DecoderLPAC(ByVal strTempFile As String) As Boolean
         On Error Resume Next
-        Dim strDestinationFile As String
 
         ' The parameter is overwritten, so the output always goes to OutputFileName.
         strTempFile = OutputFileName
@@ -57,16 +56,16 @@ Public Class cDecoder
 
     Function DecoderSHN(ByVal strTempFile As String) As Boolean
         Dim strCMDLine As String
-        Dim strFFCommand As String
+        Dim strToolCommand As String
 
         ' Errors are not caught here. If the tool cannot be started, Shell throws to the
         ' caller.
         On Error GoTo 0
-        strFFCommand = My.Application.Info.DirectoryPath & "\Encoder\Shortn32.exe -x "
+        strToolCommand = My.Application.Info.DirectoryPath & "\Encoder\Shortn32.exe -x "
         strTempFile = OutputFileName
 
         ' The paths are quoted so that names with spaces reach the tool as single arguments.
-        strCMDLine = strFFCommand & """" & InputFileName & """ """ & strTempFile & """"
+        strCMDLine = strToolCommand & """" & InputFileName & """ """ & strTempFile & """"
         ' Wait = True blocks with no timeout until the tool exits, so the WAV is complete on
         ' return. The exit code is not checked.
         Shell(strCMDLine, AppWinStyle.Hide, True)
@@ -75,13 +74,13 @@ Public Class cDecoder
 
     Function DecoderOFR(ByVal strTempFile As String) As Boolean
         Dim strCMDLine As String
-        Dim strFFCommand As String
+        Dim strToolCommand As String
 
         On Error GoTo 0
-        strFFCommand = My.Application.Info.DirectoryPath & "\Encoder\ofr.exe --decode --silent "
+        strToolCommand = My.Application.Info.DirectoryPath & "\Encoder\ofr.exe --decode --silent "
         strTempFile = OutputFileName
 
-        strCMDLine = strFFCommand & """" & InputFileName & """ --output """ & strTempFile & """"
+        strCMDLine = strToolCommand & """" & InputFileName & """ --output """ & strTempFile & """"
         Shell(strCMDLine, AppWinStyle.Hide, True)
         Return True
     End Function
@@ -89,10 +88,10 @@ Public Class cDecoder
     Function DecoderTAK(ByVal strTempFile As String) As Boolean
 
         Dim strCMDLine As String
-        Dim strFFCommand As String = My.Application.Info.DirectoryPath & "\Encoder\takc.exe "
+        Dim strToolCommand As String = My.Application.Info.DirectoryPath & "\Encoder\takc.exe "
         strTempFile = OutputFileName
         ' -overwrite lets an existing output file be replaced.
-        strCMDLine = strFFCommand & "-d -wm0 -overwrite """ & InputFileName & """ """ & strTempFile & """"
+        strCMDLine = strToolCommand & "-d -wm0 -overwrite """ & InputFileName & """ """ & strTempFile & """"
         Shell(strCMDLine, AppWinStyle.Hide, True)
 
         Return True
@@ -102,9 +101,9 @@ Public Class cDecoder
     Function DecoderALS(ByVal strTempFile As String) As Boolean
 
         Dim strCMDLine As String
-        Dim strFFCommand As String = My.Application.Info.DirectoryPath & "\Encoder\mp4als.exe "
+        Dim strToolCommand As String = My.Application.Info.DirectoryPath & "\Encoder\mp4als.exe "
         strTempFile = OutputFileName
-        strCMDLine = strFFCommand & "-x """ & InputFileName & """ """ & strTempFile & """"
+        strCMDLine = strToolCommand & "-x """ & InputFileName & """ """ & strTempFile & """"
         Shell(strCMDLine, AppWinStyle.Hide, True)
 
         Return True
@@ -114,9 +113,9 @@ Public Class cDecoder
     Function DecoderRKA(ByVal strTempFile As String) As Boolean
 
         Dim strCMDLine As String
-        Dim strFFCommand As String = My.Application.Info.DirectoryPath & "\Encoder\rkau.exe "
+        Dim strToolCommand As String = My.Application.Info.DirectoryPath & "\Encoder\rkau.exe "
         strTempFile = OutputFileName
-        strCMDLine = strFFCommand & " """ & InputFileName & """ """ & strTempFile & """"
+        strCMDLine = strToolCommand & " """ & InputFileName & """ """ & strTempFile & """"
         Shell(strCMDLine, AppWinStyle.Hide, True)
 
         Return True
@@ -126,9 +125,9 @@ Public Class cDecoder
     Function DecoderTTA(ByVal strTempFile As String) As Boolean
 
         Dim strCMDLine As String
-        Dim strFFCommand As String = My.Application.Info.DirectoryPath & "\Encoder\ttaenc.exe "
+        Dim strToolCommand As String = My.Application.Info.DirectoryPath & "\Encoder\ttaenc.exe "
         strTempFile = OutputFileName
-        strCMDLine = strFFCommand & " -d """ & InputFileName & """ -o """ & strTempFile & """"
+        strCMDLine = strToolCommand & " -d """ & InputFileName & """ -o """ & strTempFile & """"
         Shell(strCMDLine, AppWinStyle.Hide, True)
 
         Return True
@@ -138,11 +137,11 @@ Public Class cDecoder
     Function DecoderM4A(ByVal strTempFile As String) As Boolean
 
         Dim strCMDLine As String
-        Dim strFFCommand As String = My.Application.Info.DirectoryPath & "\Encoder\faad.exe "
+        Dim strToolCommand As String = My.Application.Info.DirectoryPath & "\Encoder\faad.exe "
         strTempFile = OutputFileName
 
         ' faad takes the output path before the input path.
-        strCMDLine = strFFCommand & " -o """ & strTempFile & """ """ & InputFileName & """"
+        strCMDLine = strToolCommand & " -o """ & strTempFile & """ """ & InputFileName & """"
         Shell(strCMDLine, AppWinStyle.Hide, True)
 
         Return True
@@ -152,13 +151,11 @@ Public Class cDecoder
         Dim myInfo As System.IO.FileInfo
         Dim myExt As String = ""
         Dim intFileSize As Long
-        Dim intPerc As Integer
         Dim intSampleRate As Integer
         Dim b As System.Guid
-        Dim sBytes() As Single
+        Dim sBuffer() As Single
         Dim Handle As Integer
-        Dim strFileType As String = "."
-        Dim strOExt As String = ""
+        Dim strOutputFile As String = ""
         Dim w As WaveWriter
         ' The MIDI branch's soundfont, freed with its stream.
         Dim sampleFont As Integer
@@ -172,10 +169,10 @@ Public Class cDecoder
 
         ' Device 0 initialises BASS without sound output, which is enough for decoding. Every
         ' path below calls BASS_Free, so the next Decode can initialise again.
-        If Not Bass.BASS_Init(0, 44100, BASSInit.BASS_DEFAULT, IntPtr.Zero, b) Then Return False
+        If Not Bass.BASS_Init(0, intSampleRate, BASSInit.BASS_DEFAULT, IntPtr.Zero, b) Then Return False
 
         ' Keeps the output path so it can be restored at the end.
-        strOExt = OutputFileName
+        strOutputFile = OutputFileName
 
         ' A decoder that throws (an external tool that cannot be started) frees BASS before the
         ' error reaches the caller, so the next Decode can initialise again.
@@ -235,34 +232,34 @@ Public Class cDecoder
                 Case ".pac"
 
                     ' A failed decode leaves Handle at 0, so Decode frees BASS and returns False below.
-                    If Not DecoderLPAC(strOExt) Then Exit Select
+                    If Not DecoderLPAC(strOutputFile) Then Exit Select
                     ' The external tool writes the WAV itself, so the BASS read loop is skipped.
                     ' BASS was still initialised, and SkipStream frees it.
                     GoTo SkipStream
 
                 Case ".shn"
 
-                    DecoderSHN(strOExt)
+                    DecoderSHN(strOutputFile)
                     GoTo SkipStream
 
                 Case ".m4a", ".aac"
 
-                    DecoderM4A(strOExt)
+                    DecoderM4A(strOutputFile)
                     GoTo SkipStream
 
                 Case ".als"
 
-                    DecoderALS(strOExt)
+                    DecoderALS(strOutputFile)
                     GoTo SkipStream
 
                 Case ".rka"
 
-                    DecoderRKA(strOExt)
+                    DecoderRKA(strOutputFile)
                     GoTo SkipStream
 
                 Case ".tak"
 
-                    DecoderTAK(strOExt)
+                    DecoderTAK(strOutputFile)
                     GoTo SkipStream
 
             End Select
@@ -288,19 +285,16 @@ Public Class cDecoder
 
         ' The array has 32769 elements. The request below is 32768 bytes, which is 8192 Single
         ' values, so it always fits.
-        sBytes = New Single(32768) {}
+        sBuffer = New Single(32768) {}
         Dim int2Read As Integer
-        Dim cnt2read As Integer = 0
-        Dim CurPerc As Integer
-        Dim x As Integer = 0
         ' A decoding channel reports PLAYING until its end is reached.
         Do While Bass.BASS_ChannelIsActive(Handle) = BASSActive.BASS_ACTIVE_PLAYING
-            int2Read = Bass.BASS_ChannelGetData(Handle, sBytes, 32768)
+            int2Read = Bass.BASS_ChannelGetData(Handle, sBuffer, 32768)
 
             ' -1 signals an error and is not written.
             If int2Read > 0 Then
 
-                w.Write(sBytes, int2Read)
+                w.Write(sBuffer, int2Read)
             End If
         Loop
         ' Close finishes the WAV header, so it must run before the file is used.
@@ -319,7 +313,7 @@ SkipStream:
         Catch ex As Exception
 
         End Try
-        OutputFileName = strOExt
+        OutputFileName = strOutputFile
 
         Return True
     End Function

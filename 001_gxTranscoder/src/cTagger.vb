@@ -39,19 +39,19 @@ Public Class cTagger
                 Case ".mp3", ".wv", ".mp4", ".m4a", ".wma", ".asf", ".ogg", ".wav", ".avi"
 
 
-                    Dim MyPic As TagLib.File = TagLib.File.Create(mFile)
+                    Dim tagFile As TagLib.File = TagLib.File.Create(mFile)
                     ' False means no tag is created when the file has none.
-                    MyPic.GetTag(TagLib.TagTypes.AllTags, False)
+                    tagFile.GetTag(TagLib.TagTypes.AllTags, False)
 
 
-                    mTitle = MyPic.Tag.Title
-                    mArtist = MyPic.Tag.FirstPerformer
-                    mAlbum = MyPic.Tag.Album
-                    mTrack = MyPic.Tag.Track
-                    mTrackCount = MyPic.Tag.TrackCount
-                    mYear = MyPic.Tag.Year
-                    mGenre = MyPic.Tag.FirstGenre
-                    mComment = MyPic.Tag.Comment
+                    mTitle = tagFile.Tag.Title
+                    mArtist = tagFile.Tag.FirstPerformer
+                    mAlbum = tagFile.Tag.Album
+                    mTrack = tagFile.Tag.Track
+                    mTrackCount = tagFile.Tag.TrackCount
+                    mYear = tagFile.Tag.Year
+                    mGenre = tagFile.Tag.FirstGenre
+                    mComment = tagFile.Tag.Comment
 
                     Return True
                 Case Else
@@ -80,7 +80,7 @@ Public Class cTagger
     Public Function writeTag() As Boolean
         ' TagLib takes performers and genres as arrays. Only one artist and one genre are
         ' written, and they replace all existing entries.
-        Dim audi(0) As String
+        Dim performers(0) As String
         Dim genre(0) As String
         If mFile = "" Then
             Return False
@@ -92,31 +92,31 @@ Public Class cTagger
             myFile = New System.IO.FileInfo(mFile)
             strExt = myFile.Extension
 
-            Select Case myFile.Extension
+            Select Case strExt
                 Case ".mp3", ".wv", ".mp4", ".m4a", ".wma", ".asf", ".ogg", ".wav", ".avi"
 
-                    Dim MyPic As TagLib.File = TagLib.File.Create(mFile)
+                    Dim tagFile As TagLib.File = TagLib.File.Create(mFile)
                     ' True creates any missing tag types so the values below have somewhere to
                     ' go.
-                    MyPic.GetTag(TagLib.TagTypes.AllTags, True)
+                    tagFile.GetTag(TagLib.TagTypes.AllTags, True)
 
 
-                    MyPic.Tag.Title = mTitle
-                    audi(0) = mArtist
+                    tagFile.Tag.Title = mTitle
+                    performers(0) = mArtist
                     genre(0) = mGenre
-                    MyPic.Tag.Performers = audi
-                    MyPic.Tag.Genres = genre
-                    MyPic.Tag.Album = mAlbum
+                    tagFile.Tag.Performers = performers
+                    tagFile.Tag.Genres = genre
+                    tagFile.Tag.Album = mAlbum
                     ' mTrack must convert to a number, otherwise the exception makes writeTag
                     ' return False before anything is saved.
-                    MyPic.Tag.Track = mTrack
-                    MyPic.Tag.TrackCount = mTrackCount
+                    tagFile.Tag.Track = mTrack
+                    tagFile.Tag.TrackCount = mTrackCount
 
-                    MyPic.Tag.Year = mYear
-                    MyPic.Tag.Comment = mComment
+                    tagFile.Tag.Year = mYear
+                    tagFile.Tag.Comment = mComment
 
                     ' Nothing reaches the disk until Save.
-                    MyPic.Save()
+                    tagFile.Save()
                     Return True
                 Case Else
                     Dim AudioGenie2 As New AudioGenie2

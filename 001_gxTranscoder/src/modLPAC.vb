@@ -64,16 +64,15 @@ Module modLPAC
     ''' Resume Next skips it and enEncoderConstructionFailed is returned.
     ''' </summary>
     Function EncodeLPAC(ByVal strInputFile As String, ByVal strOutputFile As String, ByVal Version As Integer, ByVal CompMode As Integer, ByVal JointStereo As Integer, ByVal RA As Integer) As Integer
-        Dim lngIsLPACFile As Long = lpacEncoderReturn.enEncoderConstructionFailed
-        Dim strLog As String
+        Dim lngResult As Long = lpacEncoderReturn.enEncoderConstructionFailed
         On Error Resume Next
         ' Whatever the caller passes, the DLL always receives version 6, so this argument has no
         ' effect.
         If Version <> 6 Then
             Version = 6
         End If
-        lngIsLPACFile = EncodeWaveFile_dll(strInputFile, strOutputFile, Version, CompMode, JointStereo, RA)
-        Return lngIsLPACFile
+        lngResult = EncodeWaveFile_dll(strInputFile, strOutputFile, Version, CompMode, JointStereo, RA)
+        Return lngResult
 
     End Function
 
@@ -85,10 +84,10 @@ Module modLPAC
     ''' If the DLL cannot be called, the error is skipped and deDecoderConstructionFaild is returned.
     ''' </summary>
     Function DecoderLPAC(ByVal strInputFile As String, ByVal strOutputFile As String) As Long
-        Dim i As Long = lpacDecoderReturn.deDecoderConstructionFaild
+        Dim lngResult As Long = lpacDecoderReturn.deDecoderConstructionFaild
         On Error Resume Next
-        i = DecodePacFile_dll(strInputFile, strOutputFile)
-        Return i
+        lngResult = DecodePacFile_dll(strInputFile, strOutputFile)
+        Return lngResult
 
     End Function
 
