@@ -39,14 +39,14 @@ Public Class myPlugin : Implements gallera.[Interface].IPlugin
     Dim IPlugin_aButtonText As String = "Renamer"
 
     ''' <summary>Ob beim Schließen nachgefragt werden soll</summary>
-    Dim IPlugin_AOC As Boolean = True
+    Dim IPlugin_AskOnClose As Boolean = True
 
     ''' <summary>
     ''' The backing field is private and never reassigned, so this always returns True.
     ''' </summary>
     Public ReadOnly Property AskOnClose() As Boolean Implements gallera.[Interface].IPlugin.AskOnClose
         Get
-            Return IPlugin_AOC
+            Return IPlugin_AskOnClose
         End Get
     End Property
 
