@@ -23,7 +23,7 @@ class Program
 
 	static void Main(string[] args)
 	{
-		string locale = args[0], job = args[1];
+		string locale = args[0], command = args[1];
 		bool useCache = args[args.Length - 1] == "cache";
 		if (useCache)
 		{
@@ -36,7 +36,7 @@ class Program
 			HttpContext.Current = new HttpContext(new HttpRequest("", "http://localhost/", ""), new HttpResponse(TextWriter.Null));
 		}
 		dynamic r;
-		switch (job)
+		switch (command)
 		{
 			case "cart":
 				r = Make(locale, "CartRequest");
@@ -54,8 +54,8 @@ class Program
 				break;
 			case "nodepath":
 			case "children":
-				r = Make(locale, job == "nodepath" ? "NodePathRequest" : "NodeChildrenRequest");
-				DataTable table = job == "nodepath" ? r.GetNodePath(args[2], useCache) : r.GetNodeChildren(args[2], useCache);
+				r = Make(locale, command == "nodepath" ? "NodePathRequest" : "NodeChildrenRequest");
+				DataTable table = command == "nodepath" ? r.GetNodePath(args[2], useCache) : r.GetNodeChildren(args[2], useCache);
 				if (table == null)
 					Console.WriteLine("(none)");
 				else

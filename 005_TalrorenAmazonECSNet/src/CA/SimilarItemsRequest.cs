@@ -25,15 +25,15 @@ namespace Talroren.AmazonECSNet.CA {
             similarityLookup.Request = new SimilarityLookupRequest[1]{similarityLookupRequest};
 
             if (useCache) {
-                string itemIdAndType = "CA_similar_items_to_" + ASIN;
+                string cacheKey = "CA_similar_items_to_" + ASIN;
                 // Requires an active HTTP request; HttpContext.Current is null outside one.
-                object cached = HttpContext.Current.Cache[itemIdAndType];
+                object cached = HttpContext.Current.Cache[cacheKey];
                 if (cached == null) {
                     try {
                         similarityLookupResponse = amazonService.SimilarityLookup(similarityLookup);
                         //add to cache for 24 hours
                         if (similarityLookupResponse.Items != null && similarityLookupResponse.Items[0].Request.Errors == null)
-                            HttpContext.Current.Cache.Insert(itemIdAndType, similarityLookupResponse, null, System.DateTime.Now.AddHours(24), System.TimeSpan.Zero);
+                            HttpContext.Current.Cache.Insert(cacheKey, similarityLookupResponse, null, System.DateTime.Now.AddHours(24), System.TimeSpan.Zero);
                     }
                     catch (Exception e) {
                         // Rethrowing with e.ToString() keeps the original type and stack only as

@@ -120,16 +120,16 @@ namespace Talroren.AmazonECSNet.DE
 			}
 			else if (items != null)
 			{
-				Items itemTemp = items[0];
+				Items firstItems = items[0];
 
-				if (itemTemp != null)
+				if (firstItems != null)
 				{
 					// Only the first item of the first result set is returned.
-					Item itemTempTwo = itemTemp.Item[0];
+					Item firstItem = firstItems.Item[0];
 
-					if (itemTempTwo != null)
+					if (firstItem != null)
 					{
-						return itemTempTwo;
+						return firstItem;
 					}
 				}
 			}

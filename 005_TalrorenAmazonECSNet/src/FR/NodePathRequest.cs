@@ -38,12 +38,11 @@ namespace Talroren.AmazonECSNet.FR
 			{
 				//set cache key
 				string cacheKey = "FR_node_path_" + nodeId;
-				// With useCache set, this needs a live ASP.NET request, since Current is read
-				// without a null check.
-				System.Web.HttpContext Current = System.Web.HttpContext.Current;
+				// With useCache set, this needs a live ASP.NET request, since HttpContext.Current is
+				// read without a null check.
 
 				//if not in cache
-				object cached = Current.Cache[cacheKey];
+				object cached = System.Web.HttpContext.Current.Cache[cacheKey];
 				if(cached == null)
 				{
 					try
@@ -51,7 +50,7 @@ namespace Talroren.AmazonECSNet.FR
 						browseNodeLookupResponse = amazonService.BrowseNodeLookup(browseNodeLookup);
 						// Kept for 24 hours from now, with no sliding renewal.
 						if (browseNodeLookupResponse.BrowseNodes != null && browseNodeLookupResponse.BrowseNodes[0].Request.Errors == null)
-							Current.Cache.Insert(cacheKey, browseNodeLookupResponse, (System.Web.Caching.CacheDependency)null, System.DateTime.Now.AddHours(24),System.TimeSpan.Zero);
+							System.Web.HttpContext.Current.Cache.Insert(cacheKey, browseNodeLookupResponse, null, System.DateTime.Now.AddHours(24),System.TimeSpan.Zero);
 					}
 					catch(Exception ex)
 					{
@@ -63,7 +62,7 @@ namespace Talroren.AmazonECSNet.FR
 				//otherwise fetch from cache
 				else
 				{
-					browseNodeLookupResponse = ((BrowseNodeLookupResponse)cached);
+					browseNodeLookupResponse = (BrowseNodeLookupResponse)cached;
 				}
 			}
 			else

@@ -82,10 +82,10 @@ namespace Talroren.AmazonECSNet.JP
 			}		
 			if (resBrowseNodes != null)
 			{
-				WebServices.BrowseNodes itm = resBrowseNodes[0];
-				if (itm != null)
+				WebServices.BrowseNodes browseNodes = resBrowseNodes[0];
+				if (browseNodes != null)
 				{
-					WebServices.BrowseNode[] nodes = itm.BrowseNode;
+					WebServices.BrowseNode[] nodes = browseNodes.BrowseNode;
 					if (nodes != null && nodes[0] != null)
 					{
 						// Each node names its parent as Ancestors[0]; if the requested node has no
@@ -125,16 +125,16 @@ namespace Talroren.AmazonECSNet.JP
 								}
 							}
 							// The requested node goes last, giving A, B, C.
-							DataRow rw = pathTable.NewRow();
+							DataRow nodeRow = pathTable.NewRow();
 							if (nodes[0].Name != null)
 							{
-								rw["NodeName"] = nodes[0].Name;
+								nodeRow["NodeName"] = nodes[0].Name;
 							}
 							if (nodes[0].BrowseNodeId != null)
 							{
-								rw["NodeId"] = nodes[0].BrowseNodeId;
+								nodeRow["NodeId"] = nodes[0].BrowseNodeId;
 							}
-							pathTable.Rows.Add(rw);							
+							pathTable.Rows.Add(nodeRow);							
 							return pathTable; 
 						}
 					}

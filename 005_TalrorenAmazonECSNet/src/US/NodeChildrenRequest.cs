@@ -62,41 +62,41 @@ namespace Talroren.AmazonECSNet.US{
             }
         }
 
-        WebServices.BrowseNodes[] bnsA =  browseNodeLookupResponse.BrowseNodes;
+        WebServices.BrowseNodes[] browseNodes =  browseNodeLookupResponse.BrowseNodes;
 
-        if( bnsA == null)
+        if( browseNodes == null)
             throw new Exception("Server Error - no response received");
 
         //Check for errors
-        if(bnsA[0].Request.Errors != null)
-            throw new Exception(bnsA[0].Request.Errors[0].Message);
+        if(browseNodes[0].Request.Errors != null)
+            throw new Exception(browseNodes[0].Request.Errors[0].Message);
 
-        if( bnsA != null){
-            WebServices.BrowseNodes bns = bnsA[0];
-            if(bns != null){
-                WebServices.BrowseNode[] bnA = bns.BrowseNode;
-                if (bnA != null &&
-                    bnA[0] != null){
-                    WebServices.BrowseNode [] bnA2 = bnA[0].Children;
-                    if (bnA2 != null){
-                        DataTable dt = new DataTable();
-                        dt.Columns.Add(new DataColumn("NodeName", typeof(string)));
-                        dt.Columns.Add(new DataColumn("NodeId", typeof(string)));
-                        foreach (WebServices.BrowseNode bn in bnA2){
-                            if (bn != null){
-                                DataRow child = dt.NewRow();
+        if( browseNodes != null){
+            WebServices.BrowseNodes browseNodesDetail = browseNodes[0];
+            if(browseNodesDetail != null){
+                WebServices.BrowseNode[] browseNode = browseNodesDetail.BrowseNode;
+                if (browseNode != null &&
+                    browseNode[0] != null){
+                    WebServices.BrowseNode [] children = browseNode[0].Children;
+                    if (children != null){
+                        DataTable nodeTable = new DataTable();
+                        nodeTable.Columns.Add(new DataColumn("NodeName", typeof(string)));
+                        nodeTable.Columns.Add(new DataColumn("NodeId", typeof(string)));
+                        foreach (WebServices.BrowseNode child in children){
+                            if (child != null){
+                                DataRow nodeRow = nodeTable.NewRow();
                                 // A missing name or id leaves that cell DBNull, but the row is
                                 // still added.
-                                if (bn.Name != null)
-                                    child["NodeName"] = bn.Name;
-                                if (bn.BrowseNodeId != null)
-                                    child["NodeId"] = bn.BrowseNodeId;
-                                dt.Rows.Add(child);
+                                if (child.Name != null)
+                                    nodeRow["NodeName"] = child.Name;
+                                if (child.BrowseNodeId != null)
+                                    nodeRow["NodeId"] = child.BrowseNodeId;
+                                nodeTable.Rows.Add(nodeRow);
                             }
                         }
                         // Empty Children gives a table with columns and no rows; null Children
                         // falls through to null.
-                        return dt;
+                        return nodeTable;
                     }
                 }
             }
